@@ -92,7 +92,7 @@ Friend Class GzipCompression
             Exit Sub
         End If
         Dim dstPath As String
-        If path.EndsWith("\") Then
+        If path.EndsWith("/") Then
             dstPath = path.Substring(0, path.Length - 1)
         Else
             dstPath = path
@@ -127,7 +127,7 @@ Friend Class GzipCompression
         Dim gzipsSize As Integer
         Dim gzipSize As Integer
         For i As Integer = 0 To (fileCount - 1)
-            filePass = dstPath + "\" + br.ReadString    ' ファイル名の読み込み
+            filePass = dstPath + "/" + br.ReadString    ' ファイル名の読み込み
             gzipsSize = br.ReadInt32                    ' 元サイズの読み込み（圧縮前）
             gzipSize = br.ReadInt32                     ' 圧縮サイズの読み込み（圧縮後）
             Dim gzipData(gzipSize) As Byte

@@ -42,7 +42,7 @@ Partial Public Class frmAboutMain
         End If
 
         ' intSkinID must be a valid index into the skin menu.
-        Me.lblSkinName.Text = frmMain.mnuSkins.Item(frmMain.intSkinID).Text
+        Me.lblSkinName.Text = frmMain.mnuSkins(frmMain.intSkinID).Text
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
         ' The background colour is keyed out so only the labels show over the layered base window.
         Me.TransparencyKey = Me.BackColor

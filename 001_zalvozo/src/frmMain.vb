@@ -14,7 +14,7 @@ Public Class frmMain
     ''' its exceptions are swallowed.
     ''' </summary>
     Private plugins() As Global.SolmeTix.Plugin.IPlugin_1
-    Private aryPopup As ArrayList
+    Private aryPopup As New ArrayList
 
 #Region "構造体"
     Public MouseHookProcedure As HookProc
@@ -63,20 +63,20 @@ REM マウス移動用
 
 REM システム全体の大きさ
     Private intScale As Double
-    Private intBaseSize As Integer
+    Private intBaseSize As Integer = 50
 
 REM アニメーション用時間
     Private datAnimation As DateTime
 
 REM 起動時アニメーション用時間
-    Private intStartUp As Integer
-    Private flgStartUp As Boolean
+    Private intStartUp As Integer = 0
+    Private flgStartUp As Boolean = True
 
 REM アニメーションレイヤー
-    Private intAnimationListNormal As Hashtable
-    Private intAnimationListNormalMax As Hashtable
-    Private intAnimationListLoop As Hashtable
-    Private intAnimationListLoopMax As Hashtable
+    Private intAnimationListNormal As New Hashtable
+    Private intAnimationListNormalMax As New Hashtable
+    Private intAnimationListLoop As New Hashtable
+    Private intAnimationListLoopMax As New Hashtable
 
     Dim intOldSec As Integer
     ''' <summary>
@@ -99,13 +99,13 @@ REM Skin変更用メニュー
     Public mnuSkins() As ToolStripMenuItem
 
     Private arySkins As ArrayList
-    Private xmlSkins As ArrayList
+    Private xmlSkins As New ArrayList
     Public intSkinID As Integer
     Public intoldSkinID As Integer
-    Private lstSkins As Hashtable
+    Private lstSkins As New Hashtable
     Private ordSkins As Hashtable
 
-    Private skinFileName As ArrayList
+    Private skinFileName As New ArrayList
 
     Public mnuLanguage() As ToolStripMenuItem '言語変更用メニュー
 
@@ -135,8 +135,8 @@ REM Skin変更用メニュー
     Private flgSplashPosition As Integer
 
     REM コナミコマンド用変数
-    Private intKonamiCommand() As Integer
-    Private intKeyInput() As Integer
+    Private intKonamiCommand() As Integer = {Keys.Up, Keys.Up, Keys.Down, Keys.Down, Keys.Left, Keys.Right, Keys.Left, Keys.Right, Keys.B, Keys.A}
+    Private intKeyInput(9) As Integer
     Private intDisplayHeight, intDisplayWidth, intDisplayColor As Object
 
     REM 時間すらせずにすらずに
@@ -159,6 +159,19 @@ ByVal hwndCallback As Integer) As Integer
 
     Private strLastPlaySound As String
     Private Const SoundAlias As String = "closesound"
+
+    Public Sub New()
+        InitializeComponent()
+
+        intDisplayHeight = Screen.PrimaryScreen.WorkingArea.Height
+        intDisplayWidth = Screen.PrimaryScreen.WorkingArea.Width
+
+        REM メニューはスキンと言語のファイル数分
+        If System.IO.Directory.Exists("Skin") Then ReDim mnuSkins(System.IO.Directory.GetFiles("Skin", "*.skin").Length - 1)
+        If System.IO.Directory.Exists("lang") Then ReDim mnuLanguage(System.IO.Directory.GetFiles("lang", "*.xml").Length - 1)
+
+        strWindowCloseFile = New String() {New Settings().SettingRead().SoundWindowClose}
+    End Sub
 
     Public ReadOnly Property MainForm() As System.Windows.Forms.Form Implements Global.SolmeTix.Plugin.IPluginHost_1.MainForm
         Get
@@ -624,7 +637,7 @@ ByVal hwndCallback As Integer) As Integer
         End If
     End Sub
 
-    Public Sub Form1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Public Sub Form1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         If flgMove = True And flgMikire = True Then
             ' The window may hang 30 pixels past the bottom and right edges. For example, with a
             ' height of 768, base 100 and scale 2, Top is capped at 598, putting the bottom edge
@@ -683,8 +696,8 @@ ByVal hwndCallback As Integer) As Integer
         End If
 
         REM ・img/popup.pngの確認
-        If System.IO.File.Exists("img\popup.png") = False Then
-            strError += "img\popup.pngファイルが見つかりませんでした" & vbCrLf
+        If System.IO.File.Exists("img/popup.png") = False Then
+            strError += "img/popup.pngファイルが見つかりませんでした" & vbCrLf
             flgEmergency = True
         End If
         If flgEmergency = True Then
@@ -737,7 +750,7 @@ ByVal hwndCallback As Integer) As Integer
         frmSplashBase.setStatus("スキンファイルの取得中...", 30)
 
         Dim files() As String
-        files = System.IO.Directory.GetFiles("skin", "*.skin")
+        files = System.IO.Directory.GetFiles("Skin", "*.skin")
         loopcount = 0
 
         For Each f As String In files
@@ -756,11 +769,11 @@ ByVal hwndCallback As Integer) As Integer
 
             ' Each package is unpacked only to read its Skin.xml; the folder is deleted below
             ' either way.
-            tmpZ.Decompress(f, "skin\" & tmpFileName)
+            tmpZ.Decompress(f, "Skin/" & tmpFileName)
 
-            If System.IO.File.Exists("skin\" & tmpFileName & "\Skin.xml") = True And System.IO.File.Exists("skin\" & tmpFileName & "\Skin.dat") = True Then
+            If System.IO.File.Exists("Skin/" & tmpFileName & "/Skin.xml") = True And System.IO.File.Exists("Skin/" & tmpFileName & "/Skin.dat") = True Then
                 Dim tmpSkin As Skin = New Skin
-                tmpSkin = tmpSkin.SettingRead("skin\" & tmpFileName & "\Skin.xml")
+                tmpSkin = tmpSkin.SettingRead("Skin/" & tmpFileName & "/Skin.xml")
 
                 ' loopcount advances only for valid skins, so xmlSkins, mnuSkins, lstSkins and
                 ' skinFileName share the same index.
@@ -786,7 +799,7 @@ ByVal hwndCallback As Integer) As Integer
                 ' it.
                 frmSplashBase.setStatus(tmpSkin.Base.SkinName & "を確認...", CType(30 + loopcount / files.Length * 30, Integer))
             End If
-            If tmpFileName <> "" Then System.IO.Directory.Delete("skin\" & tmpFileName, True)
+            If tmpFileName <> "" Then System.IO.Directory.Delete("Skin/" & tmpFileName, True)
 
         Next
 
@@ -1305,15 +1318,15 @@ ByVal hwndCallback As Integer) As Integer
 
             ' The package is only unpacked long enough to load Skin.dat and Sound.dat into
             ' hashtables; the folder is deleted right after.
-            obj.Decompress("skin\" & skinFileName(intSkinID) & ".skin", "skin\" & skinFileName(intSkinID))
+            obj.Decompress("Skin/" & skinFileName(intSkinID) & ".skin", "Skin/" & skinFileName(intSkinID))
 
             Dim objHash As New AllObject
             objHash.Pass = "_" & strBase.SkinPass & "_"
 
-            SkinImg = objHash.HashtableLoad("Skin\" & skinFileName(intSkinID) & "\Skin.dat")
-            SkinSnd = objHash.HashtableLoad("Skin\" & skinFileName(intSkinID) & "\Sound.dat")
+            SkinImg = objHash.HashtableLoad("Skin/" & skinFileName(intSkinID) & "/Skin.dat")
+            SkinSnd = objHash.HashtableLoad("Skin/" & skinFileName(intSkinID) & "/Sound.dat")
 
-            System.IO.Directory.Delete("skin\" & skinFileName(intSkinID), True)
+            System.IO.Directory.Delete("Skin/" & skinFileName(intSkinID), True)
 
             Try
                 bmpBase = New Bitmap(strBase.SkinImageSizeWidth, strBase.SkinImageSizeHeight)
@@ -1469,10 +1482,10 @@ ByVal hwndCallback As Integer) As Integer
         icoTaskTray.Text = tasktime
 
         ' The plugins get the language file name without its extension. For example,
-        ' "lang\English.xml" gives str2 "xml" and str3 "English.xml", so Substring(0, 11 - 3 - 1)
+        ' "lang/English.xml" gives str2 "xml" and str3 "English.xml", so Substring(0, 11 - 3 - 1)
         ' gives "English".
         Dim strArray() As String = hasLangXML(strLangName).Split(".")
-        Dim strArray2() As String = hasLangXML(strLangName).Split("\")
+        Dim strArray2() As String = hasLangXML(strLangName).Split(System.IO.Path.DirectorySeparatorChar)
         Dim str2 As String = strArray(strArray.Length - 1)
         Dim str3 As String = strArray2(strArray2.Length - 1)
 
@@ -1519,7 +1532,7 @@ ByVal hwndCallback As Integer) As Integer
         Dim tmpNumber As Integer = 0
         hasLangXML = New Hashtable
 
-        If System.IO.Directory.Exists("Lang") = False Then
+        If System.IO.Directory.Exists("lang") = False Then
             mnuLang.Enabled = False
             Exit Sub
         End If

@@ -24,7 +24,7 @@ Public Class frmPopupWindow
 
         Me.Height = 0
         Me.Left = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width - Me.Width - 3
-        Me.BackgroundImage = New Bitmap("img\popup.png")
+        Me.BackgroundImage = New Bitmap("img/popup.png")
         lblMessage.Text = strMessage
         lblTitle.Text = strTitle
         tmrStartUp.Interval = 100

@@ -113,14 +113,14 @@ Public NotInheritable Class frmSplashBase
             filename = arlSplash(rndIndex)
         End If
         If appSettings.SplashImage <> "" Then
-            If System.IO.File.Exists("img\" & appSettings.SplashImage) Then
+            If System.IO.File.Exists("img/" & appSettings.SplashImage) Then
                 filename = appSettings.SplashImage
             End If
         End If
         Dim GFX1 As Graphics
         GFX1 = Graphics.FromHwnd(Me.Handle)
-        If System.IO.File.Exists("img\" & filename) Then
-            bmp = New Bitmap("img\" & filename)
+        If System.IO.File.Exists("img/" & filename) Then
+            bmp = New Bitmap("img/" & filename)
         End If
         If bmp.Width < 200 Then
             bmp = New Bitmap(200, 1)

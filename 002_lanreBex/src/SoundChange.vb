@@ -11,7 +11,7 @@ Public Class SoundChange
         'メディアダイアログ初期化
         ofdSound.Title = "音声の選択"
         ofdSound.Filter = "再生できるファイル(*.wav;*.mp3)|*.wav;*.mp3"
-        ' The language file is read from a relative "lang\" path, so the dialog must not leave the
+        ' The language file is read from a relative "lang/" path, so the dialog must not leave the
         ' working directory changed.
         ofdSound.RestoreDirectory = True
 
@@ -22,7 +22,7 @@ Public Class SoundChange
         Dim StngO As New Settings
         Dim Stng As Settings = StngO.SettingRead
         Dim Lang As New Language
-        Lang = Lang.SettingRead("lang\" & Stng.Lang & ".xml")
+        Lang = Lang.SettingRead("lang/" & Stng.Lang & ".xml")
         ' Without language data, the designer's Japanese labels remain.
         If Not (IsNothing(Lang)) Then
             '表示用メッセージ

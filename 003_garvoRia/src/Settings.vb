@@ -52,7 +52,7 @@ Public Class Settings
     Public Sub SettingWrite()
         Dim xs1 As New XmlSerializer(GetType(Settings))
         ' FileMode.Create truncates the old file before writing.
-        Dim fs1 As New FileStream("Plugin\PluginTimeSignal.xml", FileMode.Create)
+        Dim fs1 As New FileStream("Plugin/PluginTimeSignal.xml", FileMode.Create)
         xs1.Serialize(fs1, Me)
         fs1.Close()
     End Sub
@@ -65,7 +65,7 @@ Public Class Settings
         ' Lang Nothing.
         SettingRead = New Settings
         Try
-            Dim fs1 As New FileStream("Plugin\PluginTimeSignal.xml", FileMode.Open)
+            Dim fs1 As New FileStream("Plugin/PluginTimeSignal.xml", FileMode.Open)
             SettingRead = CType(xs1.Deserialize(fs1), Settings)
             fs1.Close()
         Catch

@@ -30,7 +30,7 @@ Public Class SoundChange
         SetData = SettingData.SettingRead()
 
         Dim LangData As New Language
-        LangData = LangData.SettingRead("lang\" & SetData.Lang & ".xml")
+        LangData = LangData.SettingRead("lang/" & SetData.Lang & ".xml")
         ' If the language file cannot be read, the designer's Japanese texts stay.
         If IsNothing(LangData) = False Then
             btnTimerTimeSignalPlay.Text = LangData.SoundEffectPlay

@@ -55,7 +55,7 @@ Public Class Settings
     Public Sub SettingWrite()
         Dim clsSerializer As New XmlSerializer(GetType(Settings))
         ' FileMode.Create replaces the whole file. The path is relative to the working directory.
-        Dim W As New FileStream("Plugin\PluginNTP.xml", FileMode.Create)
+        Dim W As New FileStream("Plugin/PluginNTP.xml", FileMode.Create)
         clsSerializer.Serialize(W, Me)
         W.Close()
     End Sub
@@ -65,7 +65,7 @@ Public Class Settings
         Dim clsSettings As New Settings
         ' Any error, such as a missing file or bad XML, is ignored and defaults are returned.
         Try
-            Dim fs As New FileStream("Plugin\PluginNTP.xml", FileMode.Open)
+            Dim fs As New FileStream("Plugin/PluginNTP.xml", FileMode.Open)
             clsSettings = CType(clsSerializer.Deserialize(fs), Settings)
             fs.Close()
         Catch

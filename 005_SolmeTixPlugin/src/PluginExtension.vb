@@ -7,6 +7,7 @@ Public Interface IPluginHost_1
     ''' </summary>
     Sub ShowMessage(ByVal plugin As IPlugin_1, ByVal strTitle As String, ByVal strMessage As String, ByVal intSecond As Integer, ByVal strMessageid As String)
     Sub ShowAlert(ByVal plugin As IPlugin_1, ByVal msg As String)
+    Sub ResultMessage(ByVal strPluginName As String, ByVal strMessageid As String)
 End Interface
 
 Public Interface IPlugin_1

@@ -146,8 +146,8 @@ Public Class STW
         ImageDrawMain()
         Dim lang As New Language
         ' The language file name is built from setting.Lang; for example, "en" gives
-        ' "Plugin\PluginSTWen.xml". The path is relative to the current directory.
-        lang = lang.SettingRead("Plugin\PluginSTW" & setting.Lang & ".xml")
+        ' "Plugin/PluginSTWen.xml". The path is relative to the current directory.
+        lang = lang.SettingRead("Plugin/PluginSTW" & setting.Lang & ".xml")
         strStop = lang.StopButtonToolTip
         strStart = lang.StartButtonToolTip
         strReset = lang.ResetButtonToolTip

@@ -144,7 +144,7 @@ Public Class frmAlarm
 
         ' The language file name is built from the stored language code. If reading gives Nothing,
         ' the Japanese texts from the designer stay.
-        objLanguage = objLanguage.SettingRead("Plugin\PluginAlarm" & setSettings.Lang & ".xml")
+        objLanguage = objLanguage.SettingRead("Plugin/PluginAlarm" & setSettings.Lang & ".xml")
 
         If Not IsNothing(objLanguage) Then
             For i = 1 To 10

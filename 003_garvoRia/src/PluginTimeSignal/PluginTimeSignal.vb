@@ -227,7 +227,7 @@ Public Class PluginTimeSignal
     Public Sub ChangeLanguage(ByVal strLangName As String) Implements IPlugin_1.ChangeLanguage
         ' An unknown language returns before the settings file or menu text is touched. For "en"
         ' the file looked for is Plugin\PluginTimeSignalen.xml, relative to the current directory.
-        If File.Exists("Plugin\PluginTimeSignal" & strLangName & ".xml") = False Then
+        If File.Exists("Plugin/PluginTimeSignal" & strLangName & ".xml") = False Then
             Exit Sub
         End If
         Dim setting As New Settings
@@ -239,7 +239,7 @@ Public Class PluginTimeSignal
         Setting_.SettingWrite()
         objLanguage = New Language
         ' Elements absent from the language file keep the Japanese defaults from Language.
-        objLanguage = objLanguage.SettingRead("Plugin\PluginTimeSignal" & strLangName & ".xml")
+        objLanguage = objLanguage.SettingRead("Plugin/PluginTimeSignal" & strLangName & ".xml")
         mnuMenu.Text = objLanguage.PluginName
         mnuMenu.ToolTipText = objLanguage.PluginNameToolTip
         mnuChangeSound.Text = objLanguage.SoundEffect

@@ -131,7 +131,7 @@ Public Class PluginNTP
 
     Public Sub ChangeLanguage(ByVal strLangName As String) Implements IPlugin_1.ChangeLanguage
         REM 定義ファイル存在確認
-        Dim strIniFile As String = "Plugin\PluginNTP" & strLangName & ".xml"
+        Dim strIniFile As String = "Plugin/PluginNTP" & strLangName & ".xml"
 
         ' Without a language file, the current texts and saved language stay unchanged.
         If File.Exists(strIniFile) = False Then
@@ -199,7 +199,7 @@ Public Class PluginNTP
         REM 言語設定ロード
         Dim clsLangSuki As New Language
         ' Message texts come from the saved language's file.
-        Dim clsLang As Language = clsLangSuki.SettingRead("Plugin\PluginNTP" & clsNtp.Lang & ".xml")
+        Dim clsLang As Language = clsLangSuki.SettingRead("Plugin/PluginNTP" & clsNtp.Lang & ".xml")
         REM 時間合わせ
         Try
             Dim datetime As Date = clsGetNTP.DoSocketNTPTime(clsNtp.strNtpUrl)

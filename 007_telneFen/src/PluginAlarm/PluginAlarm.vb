@@ -381,7 +381,7 @@ Public Class PluginAlarm
         '-----------------------------------------------------------------------
         ' 言語変更時に呼ばれる関数
         '-----------------------------------------------------------------------
-        If System.IO.File.Exists("Plugin\PluginAlarm" & strLangName & ".xml") = False Then
+        If System.IO.File.Exists("Plugin/PluginAlarm" & strLangName & ".xml") = False Then
             Exit Sub
         End If
 
@@ -396,7 +396,7 @@ Public Class PluginAlarm
         '表示を変更
         Dim objLanguage As Language
         objLanguage = New Language
-        objLanguage = objLanguage.SettingRead("Plugin\PluginAlarm" & strLangName & ".xml")
+        objLanguage = objLanguage.SettingRead("Plugin/PluginAlarm" & strLangName & ".xml")
 
         mnuMenu.Text = objLanguage.PluginName
         mnuMenu.ToolTipText = objLanguage.PluginNameToolTip
