@@ -177,14 +177,14 @@ static void fit_window(Window win, int w, int h) {
     Window root, parent, *children = NULL;
     unsigned nchildren;
     XWindowAttributes a;
-    if (!XGetWindowAttributes(dpy, win, &a) || (a.width == w && a.height == h)) return;
-    if (XQueryTree(dpy, win, &root, &parent, &children, &nchildren) && parent != root) {
+    if (!XGetWindowAttributes(dpy, win, &a)) return;
+    if (XQueryTree(dpy, win, &root, &parent, &children, &nchildren) && parent != root && a.x == 0 && a.y == 0) {
         XWindowAttributes pa;
-        if (XGetWindowAttributes(dpy, parent, &pa) && pa.width == a.width && pa.height == a.height)
+        if (XGetWindowAttributes(dpy, parent, &pa) && (pa.width != w || pa.height != h))
             XResizeWindow(dpy, parent, w, h);
     }
     if (children) XFree(children);
-    XResizeWindow(dpy, win, w, h);
+    if (a.width != w || a.height != h) XResizeWindow(dpy, win, w, h);
 }
 
 static HOOKPROC mouse_hook;

@@ -141,4 +141,17 @@ Public Class ClockTests
         Assert.Equal("<Skin/>", File.ReadAllText(dir & "/out/Skin.xml"))
         Directory.Delete(dir, True)
     End Sub
+
+    <Fact>
+    Public Sub FindPluginsFindsThePluginInThePluginFolder()
+        Using run As New RunFolder()
+            File.Copy(GetType(garvoRia.Settings).Assembly.Location, IO.Path.Combine(run.Path, "Plugin", "garvoRia.dll"))
+            Dim found() As zalvozo.SolmeTix.PluginInfo = zalvozo.SolmeTix.PluginInfo.FindPlugins()
+            Assert.Single(found)
+            Dim host As New TestHost
+            Dim plugin As Global.SolmeTix.Plugin.IPlugin_1 = found(0).CreateInstance(host)
+            Assert.Equal("時報", plugin.Name)
+            Assert.Same(host, plugin.Host)
+        End Using
+    End Sub
 End Class

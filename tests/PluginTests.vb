@@ -1,0 +1,82 @@
+Imports Xunit
+
+''' <summary>
+''' The time signal (003_garvoRia) and alarm (007_telneFen) plugins, driven as the host drives them.
+''' </summary>
+<Collection("cwd")>
+Public Class PluginTests
+    <Fact>
+    Public Sub TimeSignalChimesOnceAtTheHour()
+        Using New RunFolder()
+            Dim s As New garvoRia.Settings
+            s.flgTimeSignal = True
+            s.SettingWrite()
+            Dim host As New TestHost
+            Dim plugin As New garvoRia.PluginTimeSignal.PluginTimeSignal
+            plugin.Host = host
+
+            plugin.Clock(2026, 1, 1, 5, 14, 59, 59)
+            Assert.Empty(host.Messages)
+            plugin.Clock(2026, 1, 1, 5, 15, 0, 0)
+            plugin.Clock(2026, 1, 1, 5, 15, 0, 1)
+            plugin.Clock(2026, 1, 1, 5, 15, 0, 30)
+            Assert.Equal({"15時になりました"}, host.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OneTimeAlarmRingsInItsWindowAndSwitchesOff()
+        Using New RunFolder()
+            Dim s As New telneFen.Settings
+            s.AlarmSettings(1).strAlarm = "07:30:00"
+            s.AlarmSettings(1).flgAlarm = True
+            s.SettingWrite()
+            Dim host As New TestHost
+            Dim plugin As New telneFen.PluginAlarm.PluginAlarm
+            plugin.Host = host
+
+            plugin.Clock(2026, 1, 1, 5, 7, 29, 59)
+            Assert.Empty(host.Messages)
+            plugin.Clock(2026, 1, 1, 5, 7, 30, 3)
+            Assert.Single(host.Messages)
+            Assert.False(New telneFen.Settings().SettingRead().AlarmSettings(1).flgAlarm)
+            plugin.ResultMessage("Alarm")
+        End Using
+    End Sub
+
+    Private Class KeyedInputTime
+        Inherits telneFen.InputTime
+        Public Sub Press(ByVal ParamArray keys() As Keys)
+            For Each k As Keys In keys
+                OnKeyDown(New KeyEventArgs(k))
+                OnKeyUp(New KeyEventArgs(k))
+            Next
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub InputTimeBuildsTheTimeAndRefusesHour25()
+        Dim f As New KeyedInputTime
+        f.strAlarm = "00:00:00"
+        f.Show()
+        f.Press(Keys.D0, Keys.D7, Keys.D3, Keys.D5, Keys.Enter)
+        Assert.Equal("07:35:00", f.strAlarm)
+
+        Dim g As New KeyedInputTime
+        g.strAlarm = "00:00:00"
+        g.Show()
+        ' The refusal is a message box: a timer closes it once it shows.
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms
+                                        If open IsNot g AndAlso open.Modal Then open.Close() : Exit For
+                                    Next
+                                End Sub
+        closer.Start()
+        g.Press(Keys.D2, Keys.D5, Keys.D0, Keys.D0, Keys.Enter)
+        closer.Stop()
+        Assert.Equal("00:00:00", g.strAlarm)
+        Assert.False(g.IsDisposed)
+        g.Close()
+    End Sub
+End Class
