@@ -14,8 +14,9 @@ cp stubs/winapi.dll.config run/zalvozo.exe.config
 for dll in run/Plugin/*.dll; do
   [ -e "$dll" ] && cp stubs/winapi.dll.config "$dll.config"
 done
+# Plugin settings and texts; settings saved by an earlier run are kept.
 for d in 00*/Plugin; do
-  [ -d "$d" ] && cp -r "$d"/. run/Plugin/
+  cp -rn "$d"/. run/Plugin/
 done
 cd run
 export LD_LIBRARY_PATH="$PWD${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
