@@ -1067,7 +1067,7 @@ ByVal hwndCallback As Integer) As Integer
     End Sub
 
     Private Sub mnuEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEnd.Click
-        System.Windows.Forms.Application.Exit()
+        Me.Close()
     End Sub
 
     Private Sub mnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
