@@ -45,7 +45,8 @@ Public Class NtpTests
         t.Join()
         Assert.Equal(ServerTime.ToLocalTime(), got, TimeSpan.FromMilliseconds(1))
 
-        Assert.ThrowsAny(Of Exception)(Function() New briviTix.SolmeTix.Net.getNTP().DoSocketNTPTime("127.0.0.1"))
+        ' Nothing answers on 127.0.0.2.
+        Assert.ThrowsAny(Of Exception)(Function() New briviTix.SolmeTix.Net.getNTP().DoSocketNTPTime("127.0.0.2"))
     End Sub
 
     <Fact>

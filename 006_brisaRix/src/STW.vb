@@ -142,6 +142,8 @@ Public Class STW
         Dim setting As Settings = sInstance.SettingRead
         ' Location is set before the first draw because SetFormBitmap places the window at
         ' Location.
+        ' Manual keeps the saved position: Mono applies CenterScreen after Load.
+        Me.StartPosition = FormStartPosition.Manual
         Me.Location = setting.Position
         ImageDrawMain()
         Dim lang As New Language
