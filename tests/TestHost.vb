@@ -47,10 +47,6 @@ Public Class RunFolder
 
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.Directory.SetCurrentDirectory(_old)
-        ' The parts' SettingRead leaves its stream open when a file fails to parse; Mono's sharing
-        ' check would then refuse a later file that reuses the deleted file's inode.
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
         IO.Directory.Delete(Path, True)
     End Sub
 End Class

@@ -26,9 +26,9 @@ Public Class Skin
         Dim SettingSerializer As New XmlSerializer(GetType(Skin))
         SettingRead = New Skin()
         Try
-            Dim fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Open)
-            SettingRead = DirectCast(SettingSerializer.Deserialize(fs), Skin)
-            fs.Close()
+            Using fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Open)
+                SettingRead = DirectCast(SettingSerializer.Deserialize(fs), Skin)
+            End Using
         Catch
         End Try
     End Function

@@ -44,9 +44,9 @@ Public Class Settings
         Dim xs1 As New XmlSerializer(GetType(Settings))
         SettingRead = New Settings
         Try
-            Dim fs1 As New FileStream("Plugin/PluginNoodle.xml", FileMode.Open)
-            SettingRead = CType(xs1.Deserialize(fs1), Settings)
-            fs1.Close()
+            Using fs1 As New FileStream("Plugin/PluginNoodle.xml", FileMode.Open)
+                SettingRead = CType(xs1.Deserialize(fs1), Settings)
+            End Using
         Catch
         End Try
     End Function

@@ -24,9 +24,9 @@ Public Class Language
         Dim SettingSerializer As New XmlSerializer(GetType(Language))
         SettingRead = New Language()
         Try
-            Dim fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Open)
-            SettingRead = DirectCast(SettingSerializer.Deserialize(fs), Language)
-            fs.Close()
+            Using fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Open)
+                SettingRead = DirectCast(SettingSerializer.Deserialize(fs), Language)
+            End Using
         Catch
         End Try
     End Function

@@ -43,9 +43,9 @@ Public Class Settings
         Dim xs1 As New XmlSerializer(GetType(Settings))
         SettingRead = New Settings
         Try
-            Dim fs1 As New FileStream("Plugin/PluginSTW.xml", FileMode.Open)
-            SettingRead = CType(xs1.Deserialize(fs1), Settings)
-            fs1.Close()
+            Using fs1 As New FileStream("Plugin/PluginSTW.xml", FileMode.Open)
+                SettingRead = CType(xs1.Deserialize(fs1), Settings)
+            End Using
         Catch
         End Try
     End Function
