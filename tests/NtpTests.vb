@@ -65,6 +65,8 @@ Public Class NtpTests
             t.Join()
             Assert.Equal({New briviTix.Language().MessageSucceed}, host.Messages)
 
+            s.strNtpUrl = "127.0.0.2"
+            s.SettingWrite()
             menu.DropDownItems(0).PerformClick()
             Assert.Single(host.Alerts)
         End Using

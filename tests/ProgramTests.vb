@@ -1,0 +1,81 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' The main window of 001_zalvozo, started in a run folder holding the sample skins.
+''' </summary>
+<Collection("cwd")>
+Public Class ProgramTests
+    Private Class KeyedMain
+        Inherits zalvozo.frmMain
+        Public Sub Press(ByVal key As Keys)
+            OnKeyDown(New KeyEventArgs(key))
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Lays out the data folders that the program reads, as the start command does.
+    ''' </summary>
+    Private Shared Function LayOut(ByVal run As RunFolder) As RunFolder
+        Dim source As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "001_zalvozo")
+        For Each folder As String In {"Skin", "img", "lang"}
+            Directory.CreateDirectory(Path.Combine(run.Path, folder))
+            For Each f As String In Directory.GetFiles(Path.Combine(source, folder))
+                File.Copy(f, Path.Combine(run.Path, folder, Path.GetFileName(f)))
+            Next
+        Next
+        Return run
+    End Function
+
+    <Fact>
+    Public Sub StartListsTheSkinsAndCtrlRightSwitchesToTheNext()
+        Using LayOut(New RunFolder())
+            Dim main As New KeyedMain
+            main.Show()
+            Assert.Equal({"Small", "Standard"}, main.getskinFileName().Cast(Of String)().OrderBy(Function(s) s).ToArray())
+            Dim first As Integer = main.intSkinID
+
+            main.Press(Keys.Control Or Keys.Right)
+            Assert.Equal(first + 1, main.intSkinID)
+            main.Press(Keys.Control Or Keys.Right)
+            Assert.Equal(first + 1, main.intSkinID)
+            main.Press(Keys.Control Or Keys.Left)
+            Assert.Equal(first, main.intSkinID)
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavedSettingsAreLoadedAtTheNextStart()
+        Using LayOut(New RunFolder())
+            Dim main As New KeyedMain
+            main.Show()
+            main.Press(Keys.Control Or Keys.Right)
+            main.Press(Keys.Control Or Keys.D)
+            main.mnuSave.PerformClick()
+            Dim skin As String = main.mnuSkins(main.intSkinID).Text
+            main.Close()
+
+            Dim saved As zalvozo.Settings = New zalvozo.Settings().SettingRead()
+            Assert.Equal(skin, saved.SkinID)
+            Assert.False(saved.DateDisplay)
+
+            Dim again As New KeyedMain
+            again.Show()
+            Assert.Equal(skin, again.mnuSkins(again.intSkinID).Text)
+            again.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WaitAndLayeredWindowsWorkThroughTheWindowsStandIn()
+        Dim watch As Stopwatch = Stopwatch.StartNew()
+        zalvozo.SolmeTix.Common.Subroutine.Wait(200)
+        Assert.InRange(watch.ElapsedMilliseconds, 190, 1000)
+
+        Dim splash As New zalvozo.frmSplashMain
+        splash.Show()
+        splash.SetFormBitmap(New Bitmap(40, 30))
+        splash.Close()
+    End Sub
+End Class
