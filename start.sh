@@ -9,6 +9,7 @@ for p in $(grep -o '[0-9]*_[A-Za-z]*/src/[A-Za-z]*\.vbproj' zalvozo.slnx | grep 
 done
 mkdir -p run/Plugin
 cp -r 001_zalvozo/Skin 001_zalvozo/img 001_zalvozo/lang run/ 2>/dev/null || true
+cp 001_zalvozo/help/help.chm run/
 cp stubs/libwinapi.so run/
 cp stubs/winapi.dll.config run/zalvozo.exe.config
 for dll in run/Plugin/*.dll; do
@@ -18,6 +19,8 @@ done
 for d in 00*/Plugin; do
   cp -rn "$d"/. run/Plugin/
 done
+export PATH="$PWD/stubs:$PATH"
+export MONO_HELP_VIEWER=xchm
 cd run
 export LD_LIBRARY_PATH="$PWD${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 exec mono --debug zalvozo.exe "$@"
