@@ -126,6 +126,8 @@ Public Class frmAboutBase
         ' Location is set after Show because the CenterScreen start position of frmAboutMain would
         ' otherwise decide where it appears. Owning it keeps it above this window.
         frmAboutMain.Owner = Me
+        ' Manual keeps the position set below: Mono applies CenterScreen once the form shows.
+        frmAboutMain.StartPosition = FormStartPosition.Manual
         frmAboutMain.Show()
         frmAboutMain.Location = Me.Location
     End Sub

@@ -168,6 +168,8 @@ Public Class frmDisplayOptionBase
         ' As owner, the frame keeps the hosted form above it. The frame then takes over its title,
         ' its icon and its taskbar button.
         frmSub.Owner = Me
+        ' Manual keeps the position set below: Mono applies CenterScreen once the form shows.
+        frmSub.StartPosition = FormStartPosition.Manual
         frmSub.Show()
         frmSub.Location = New Point(Location.X + bmpPL.Width, Location.Y + bmpPT.Height + 5)
         ' The hosted form fills the frame minus the edge strips. For example, with 10-pixel side

@@ -49,7 +49,7 @@ Public Class frmMain
     Private strBase As SkinBase
     Private hasLangXML As Hashtable
 
-    Private strSelectLang As String '現在の言語名
+    Private strSelectLang As String = "" '現在の言語名
     Public SelectLangXML As Language
 
 
