@@ -526,7 +526,9 @@ ByVal hwndCallback As Integer) As Integer
     End Sub
 
     Private Sub frmMain_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
-        Call setMouseHook(False)
+        ' Mono's Application.Exit closes and then disposes the form, so this runs twice; the hook
+        ' is already gone the second time.
+        If hHook <> 0 Then Call setMouseHook(False)
         Call savesetting()
     End Sub
 
@@ -1067,7 +1069,7 @@ ByVal hwndCallback As Integer) As Integer
     End Sub
 
     Private Sub mnuEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEnd.Click
-        Me.Close()
+        System.Windows.Forms.Application.Exit()
     End Sub
 
     Private Sub mnuHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
