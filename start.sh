@@ -11,7 +11,6 @@ mkdir -p run/Plugin
 cp -r 001_zalvozo/Skin 001_zalvozo/img 001_zalvozo/lang run/ 2>/dev/null || true
 cp 001_zalvozo/help/help.chm run/
 cp stubs/libwinapi.so run/
-cp stubs/winapi.dll.config run/zalvozo.exe.config
 for dll in run/Plugin/*.dll; do
   [ -e "$dll" ] && cp stubs/winapi.dll.config "$dll.config"
 done
