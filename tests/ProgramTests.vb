@@ -68,6 +68,19 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub LanguageMenuSwitchesTheMenuTexts()
+        Using LayOut(New RunFolder())
+            Dim main As New KeyedMain
+            main.Show()
+            Dim english As ToolStripMenuItem = main.mnuLanguage.First(Function(m) m.Text = "English")
+            english.PerformClick()
+            Assert.Equal("Exit", main.mnuEnd.Text)
+            Assert.Equal("English", main.SelectLangXML.LangName)
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WaitAndLayeredWindowsWorkThroughTheWindowsStandIn()
         Dim watch As Stopwatch = Stopwatch.StartNew()
         zalvozo.SolmeTix.Common.Subroutine.Wait(200)
