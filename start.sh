@@ -18,7 +18,6 @@ done
 for d in 00*/Plugin; do
   cp -rn "$d"/. run/Plugin/
 done
-export PATH="$PWD/stubs:$PATH"
 export MONO_HELP_VIEWER=xchm
 cd run
 export LD_LIBRARY_PATH="$PWD${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
