@@ -20,7 +20,6 @@ Namespace SolmeTix.Clock
         Private SkinImg As Hashtable
         Private SkinSnd As New Hashtable
 
-        Private intBaseSize As Integer
         Private intAnimationListNormal As New Hashtable
         Private intAnimationListLoop As New Hashtable
         Private flgHideDate, flgHideTime, flgHideWeek As Boolean
@@ -31,7 +30,6 @@ Namespace SolmeTix.Clock
 
         Private intYear, intMonth, intWeek, intDay, intHour, intMinute, intSecond, intMillisecond As Integer
 
-        Private flgStartUp As Boolean = True
         Private flgAftermathPending As Boolean
         Private flgAftermath As Boolean
         Private flgLayerChange As Boolean
@@ -69,12 +67,13 @@ Namespace SolmeTix.Clock
         ''' Ending the start-up makes the next Flip its aftermath: every visible layer counts as new.
         ''' </summary>
         Public Sub setStartUp(ByVal flg As Boolean)
-            flgStartUp = flg
             If flg = False Then flgAftermathPending = True
         End Sub
 
+        ''' <summary>
+        ''' Flip keeps the skin's own size; frmMain scales the picture to the base size.
+        ''' </summary>
         Public Sub setBaseSize(ByVal pBaseSize As Integer)
-            intBaseSize = pBaseSize
         End Sub
 
         ''' <summary>
