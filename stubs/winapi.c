@@ -116,6 +116,21 @@ static void put_pixels(int slot) {
     XFlush(dpy);
 }
 
+/* Mono's top-level window holds the client-area window hwnd: both follow the picture's size. */
+static void fit_window(Window win, int w, int h) {
+    Window root, parent, *children = NULL;
+    unsigned nchildren;
+    XWindowAttributes a;
+    if (!XGetWindowAttributes(dpy, win, &a)) return;
+    if (XQueryTree(dpy, win, &root, &parent, &children, &nchildren) && parent != root && a.x == 0 && a.y == 0) {
+        XWindowAttributes pa;
+        if (XGetWindowAttributes(dpy, parent, &pa) && (pa.width != w || pa.height != h))
+            XResizeWindow(dpy, parent, w, h);
+    }
+    if (children) XFree(children);
+    if (a.width != w || a.height != h) XResizeWindow(dpy, win, w, h);
+}
+
 static int ignore_errors(Display *d, XErrorEvent *e) { (void)d; (void)e; return 0; }
 
 /* Repaints a window some time after an Expose, once Mono has painted its own background. */
@@ -131,6 +146,10 @@ static void *watch(void *arg) {
                 if (!painted[i].win || painted[i].win != ev.xany.window) continue;
                 if (ev.type == Expose || ev.type == MapNotify || ev.type == ConfigureNotify)
                     painted[i].dirty_ms = now_ms();
+                /* A layered window keeps the size of its picture, whatever size Mono gives it. */
+                if (ev.type == ConfigureNotify && painted[i].pixels
+                    && (ev.xconfigure.width != painted[i].w || ev.xconfigure.height != painted[i].h))
+                    fit_window(painted[i].win, painted[i].w, painted[i].h);
                 if (ev.type == DestroyNotify) {
                     free(painted[i].pixels);
                     painted[i].win = 0;
@@ -170,21 +189,6 @@ static int slot_of(Window win) {
         XSelectInput(dpy, win, ExposureMask | StructureNotifyMask);
     }
     return free_slot;
-}
-
-/* Mono's top-level window holds the client-area window hwnd: both follow the picture's size. */
-static void fit_window(Window win, int w, int h) {
-    Window root, parent, *children = NULL;
-    unsigned nchildren;
-    XWindowAttributes a;
-    if (!XGetWindowAttributes(dpy, win, &a)) return;
-    if (XQueryTree(dpy, win, &root, &parent, &children, &nchildren) && parent != root && a.x == 0 && a.y == 0) {
-        XWindowAttributes pa;
-        if (XGetWindowAttributes(dpy, parent, &pa) && (pa.width != w || pa.height != h))
-            XResizeWindow(dpy, parent, w, h);
-    }
-    if (children) XFree(children);
-    if (a.width != w || a.height != h) XResizeWindow(dpy, win, w, h);
 }
 
 static HOOKPROC mouse_hook;
