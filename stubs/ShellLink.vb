@@ -5,8 +5,6 @@
 Public Class ShellLink
     Public Enum ShellLinkDisplayMode
         Normal = 1
-        Maximized = 3
-        Minimized = 7
     End Enum
 
     Public TargetPath As String = ""
