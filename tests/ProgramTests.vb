@@ -81,6 +81,30 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub SplashTopRightSitsAtTheTopRight()
+        Using LayOut(New RunFolder())
+            Dim s As New zalvozo.Settings
+            s.SplashPosition = 2
+            s.SettingWrite()
+            Dim splash As New zalvozo.frmSplashBase
+            splash.Show()
+            Assert.Equal(New Point(Screen.PrimaryScreen.WorkingArea.Width - splash.Width - 3, 0), splash.Location)
+            splash.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MalformedSettingsFallBackAndCanBeWrittenAgain()
+        Using New RunFolder()
+            File.WriteAllText("Setting.xml", "<?xml version=""1.0""?><Settings><RandomSkin>sometimes</RandomSkin></Settings>")
+            Dim s As zalvozo.Settings = New zalvozo.Settings().SettingRead()
+            s.SplashPosition = 3
+            s.SettingWrite()
+            Assert.Equal(3, New zalvozo.Settings().SettingRead().SplashPosition)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WaitAndLayeredWindowsWorkThroughTheWindowsStandIn()
         Dim watch As Stopwatch = Stopwatch.StartNew()
         zalvozo.SolmeTix.Common.Subroutine.Wait(200)

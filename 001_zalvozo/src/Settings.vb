@@ -318,9 +318,9 @@ Public Class Settings
         ' or malformed and the exception is swallowed.
         Dim SettingTemp As New Settings
         Try
-            Dim myReadFileStream As New FileStream("Setting.xml", FileMode.Open)
-            SettingTemp = DirectCast(testSerializer.Deserialize(myReadFileStream), Settings)
-            myReadFileStream.Close()
+            Using myReadFileStream As New FileStream("Setting.xml", FileMode.Open)
+                SettingTemp = DirectCast(testSerializer.Deserialize(myReadFileStream), Settings)
+            End Using
         Catch
         End Try
         Return SettingTemp

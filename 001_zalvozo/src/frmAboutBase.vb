@@ -128,6 +128,9 @@ Public Class frmAboutBase
         frmAboutMain.Owner = Me
         ' Manual keeps the position set below: Mono applies CenterScreen once the form shows.
         frmAboutMain.StartPosition = FormStartPosition.Manual
+        ' Mono recreates a shown form's window when its Load changes ShowInTaskbar and leaves the
+        ' old window on screen, where a mouse move after closing ends the program.
+        frmAboutMain.ShowInTaskbar = False
         frmAboutMain.Show()
         frmAboutMain.Location = Me.Location
     End Sub

@@ -21,6 +21,8 @@ Partial Public Class frmAboutMain
         Dim strTitle As String
         Dim strVer() As String
         ShowInTaskbar = False
+        ' Under Mono the base window keeps the keyboard, so Esc there closes this window too.
+        AddHandler Owner.KeyDown, AddressOf frmAbout_KeyDown
         If Not My.Application.Info.Title = "" Then
             strTitle = My.Application.Info.Title
         Else

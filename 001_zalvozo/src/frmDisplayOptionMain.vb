@@ -125,6 +125,8 @@ Public Class frmDisplayOptionMain
         Dim splashList As ArrayList
         splashList = getSplashList()
 
+        ' Mono runs this Load again when the frame sets ShowInTaskbar, so the list is emptied first.
+        lstSplashList.Items.Clear()
         For Each Curfile As String In splashList
             lstSplashList.Items.Add(Curfile)
 

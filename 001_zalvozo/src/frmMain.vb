@@ -530,6 +530,8 @@ ByVal hwndCallback As Integer) As Integer
         ' is already gone the second time.
         If hHook <> 0 Then Call setMouseHook(False)
         Call savesetting()
+        ' Mono's NotifyIcon is not in the components container, so it is disposed here.
+        icoTaskTray.Dispose()
     End Sub
 
 
@@ -863,6 +865,16 @@ ByVal hwndCallback As Integer) As Integer
         Call setSukesuke(tmpSettings.sukesuke)
 
         Me.ContextMenuStrip = mnuPopup
+        ' Mono registers shortcut keys only when they are assigned after the menu is laid out.
+        mnuPopup.PerformLayout()
+        For Each item As ToolStripItem In mnuPopup.Items
+            Dim menuItem As ToolStripMenuItem = TryCast(item, ToolStripMenuItem)
+            If menuItem IsNot Nothing AndAlso menuItem.ShortcutKeys <> Keys.None Then
+                Dim shortcut As Keys = menuItem.ShortcutKeys
+                menuItem.ShortcutKeys = Keys.None
+                menuItem.ShortcutKeys = shortcut
+            End If
+        Next
 
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.None
 

@@ -128,6 +128,8 @@ Public NotInheritable Class frmSplashBase
         GFX1.Dispose()
         Me.Width = bmp.Width
         Me.Height = bmp.Height + 30
+        ' Manual keeps the position set below: Mono applies CenterScreen once the form shows.
+        Me.StartPosition = FormStartPosition.Manual
         Select Case appSettings.SplashPosition
             Case 0
                 Me.Top = CInt(System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height / 2 - Me.Height / 2)
@@ -136,11 +138,11 @@ Public NotInheritable Class frmSplashBase
                 Me.Top = 0
                 Me.Left = 0
             Case 2
-                Me.Top = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Me.Height - 3
-                Me.Left = 0
-            Case 3
                 Me.Top = 0
                 Me.Left = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width - Me.Width - 3
+            Case 3
+                Me.Top = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Me.Height - 3
+                Me.Left = 0
             Case Else
                 Me.Top = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height - Me.Height - 3
                 Me.Left = System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width - Me.Width - 3
