@@ -14,9 +14,10 @@ cp stubs/libwinapi.so run/
 for dll in run/Plugin/*.dll; do
   [ -e "$dll" ] && cp stubs/winapi.dll.config "$dll.config"
 done
-# Plugin settings and texts; settings saved by an earlier run are kept.
+# Plugin settings and texts; settings saved by an earlier run are kept, texts are updated.
 for d in 00*/Plugin; do
   cp -rn "$d"/. run/Plugin/
+  cp "$d"/*English.xml "$d"/*Japanese.xml run/Plugin/
 done
 export MONO_HELP_VIEWER=xchm
 cd run

@@ -81,6 +81,31 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub PluginMenusSwitchToEnglishAndBackToJapanese()
+        Using run As RunFolder = LayOut(New RunFolder())
+            Dim root As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..")
+            For Each part As Type In {GetType(garvoRia.Settings), GetType(telneFen.Settings), GetType(briviTix.Settings), GetType(brisaRix.Settings), GetType(lanreBex.Settings)}
+                File.Copy(part.Assembly.Location, Path.Combine(run.Path, "Plugin", Path.GetFileName(part.Assembly.Location)))
+            Next
+            ' The parts' plugin texts, as the start command copies them.
+            For Each f As String In Directory.GetFiles(root, "Plugin*.xml", SearchOption.AllDirectories)
+                If Path.GetFileName(Path.GetDirectoryName(Path.GetDirectoryName(f))).StartsWith("00") Then File.Copy(f, Path.Combine(run.Path, "Plugin", Path.GetFileName(f)))
+            Next
+            Dim main As New KeyedMain
+            main.Show()
+            Dim menuTexts As Func(Of String()) = Function() main.mnuPlugins.DropDownItems.Cast(Of ToolStripItem)().Select(Function(m) m.Text).OrderBy(Function(t) t, StringComparer.Ordinal).ToArray()
+            Dim japanese() As String = {"アラーム", "ストップウォッチ", "ラーメンタイマー", "時報", "時間合わせ"}
+            Assert.Equal(japanese, menuTexts())
+
+            main.mnuLanguage.First(Function(m) m.Text = "English").PerformClick()
+            Assert.Empty(menuTexts().Intersect(japanese))
+            main.mnuLanguage.First(Function(m) m.Text = "日本語").PerformClick()
+            Assert.Equal(japanese, menuTexts())
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SplashTopRightSitsAtTheTopRight()
         Using LayOut(New RunFolder())
             Dim s As New zalvozo.Settings

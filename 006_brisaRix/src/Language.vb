@@ -2,10 +2,12 @@ Imports System.IO
 Imports System.Xml.Serialization
 
 ''' <summary>
-''' The stopwatch's tooltip texts, read from Plugin/PluginSTW&lt;lang&gt;.xml; an entry missing from
+''' The stopwatch's menu and tooltip texts, read from Plugin/PluginSTW&lt;lang&gt;.xml; an entry missing from
 ''' the file keeps the Japanese default.
 ''' </summary>
 Public Class Language
+    Public PluginName As String = "ストップウォッチ"
+    Public PluginNameToolTip As String = "ストップウォッチを表示します"
     Public StartButtonToolTip As String = "スタート"
     Public StopButtonToolTip As String = "ストップ"
     Public ResetButtonToolTip As String = "リセット"

@@ -59,7 +59,8 @@ Public Class PluginSTW
     End Sub
 
     ''' <summary>
-    ''' Keeps the language whose Plugin/PluginSTW&lt;lang&gt;.xml exists; STW reads its texts from it.
+    ''' Keeps the language whose Plugin/PluginSTW&lt;lang&gt;.xml exists and sets the menu texts from
+    ''' it; STW reads its texts from it.
     ''' </summary>
     Public Sub ChangeLanguage(ByVal strLangName As String) Implements IPlugin_1.ChangeLanguage
         If File.Exists("Plugin/PluginSTW" & strLangName & ".xml") = False Then
@@ -68,6 +69,9 @@ Public Class PluginSTW
         Dim setting As Settings = New Settings().SettingRead()
         setting.Lang = strLangName
         setting.SettingWrite()
+        Dim objLanguage As Language = New Language().SettingRead("Plugin/PluginSTW" & strLangName & ".xml")
+        mnuMenu.Text = objLanguage.PluginName
+        mnuMenu.ToolTipText = objLanguage.PluginNameToolTip
     End Sub
 
     Public Sub ResultMessage(ByVal Messageid As String) Implements IPlugin_1.ResultMessage
