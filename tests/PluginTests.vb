@@ -6,7 +6,7 @@ Imports Xunit
 <Collection("cwd")>
 Public Class PluginTests
     <Fact>
-    Public Sub TimeSignalChimesOnceAtTheHour()
+    Public Sub TimeSignalSavedOnIsCheckedAndChimesOnceAtTheHour()
         Using New RunFolder()
             Dim s As New garvoRia.Settings
             s.flgTimeSignal = True
@@ -14,6 +14,7 @@ Public Class PluginTests
             Dim host As New TestHost
             Dim plugin As New garvoRia.PluginTimeSignal.PluginTimeSignal
             plugin.Host = host
+            Assert.True(plugin.Init().Checked)
 
             plugin.Clock(2026, 1, 1, 5, 14, 59, 59)
             Assert.Empty(host.Messages)
@@ -40,6 +41,29 @@ Public Class PluginTests
             plugin.Clock(2026, 1, 1, 5, 7, 30, 3)
             Assert.Single(host.Messages)
             Assert.False(New telneFen.Settings().SettingRead().AlarmSettings(1).flgAlarm)
+            plugin.ResultMessage("Alarm")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EveryDayAlarmRingsAfterAOneTimeAlarm()
+        Using New RunFolder()
+            Dim s As New telneFen.Settings
+            s.AlarmSettings(1).strAlarm = "07:30:00"
+            s.AlarmSettings(1).flgAlarm = True
+            s.AlarmSettings(2).strAlarm = "07:31:00"
+            s.AlarmSettings(2).flgAlarm = True
+            s.AlarmSettings(2).flgEveryday = True
+            s.SettingWrite()
+            Dim host As New TestHost
+            Dim plugin As New telneFen.PluginAlarm.PluginAlarm
+            plugin.Host = host
+
+            For second As Integer = 0 To 59
+                plugin.Clock(2026, 1, 1, 5, 7, 30, second)
+            Next
+            plugin.Clock(2026, 1, 1, 5, 7, 31, 0)
+            Assert.Equal(2, host.Messages.Count)
             plugin.ResultMessage("Alarm")
         End Using
     End Sub

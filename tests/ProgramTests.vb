@@ -105,6 +105,25 @@ Public Class ProgramTests
         End Using
     End Sub
 
+    Private Shared Function OpenPopups() As zalvozo.frmPopupWindow()
+        Return Application.OpenForms.OfType(Of zalvozo.frmPopupWindow)().ToArray()
+    End Function
+
+    <Fact>
+    Public Sub PopupAfterAClosedOneTakesTheBottomSlot()
+        Using LayOut(New RunFolder())
+            Dim main As New KeyedMain
+            main.Show()
+            Dim plugin As New garvoRia.PluginTimeSignal.PluginTimeSignal
+            main.ShowMessage(plugin, "title", "first", 15, "first")
+            OpenPopups().Single().Close()
+            main.ShowMessage(plugin, "title", "second", 15, "second")
+            Assert.Equal(0, OpenPopups().Single().intWindowNum)
+            OpenPopups().Single().Close()
+            main.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SplashTopRightSitsAtTheTopRight()
         Using LayOut(New RunFolder())

@@ -188,6 +188,11 @@ ByVal hwndCallback As Integer) As Integer
         Dim p As frmPopupWindow
         Dim p2 As frmPopupWindow
         For Each p2 In aryPopup2
+            ' A popup that has closed is dropped and not counted.
+            If p2.IsDisposed Then
+                aryPopup.Remove(p2)
+                Continue For
+            End If
             If strMessageid = p2.strMessageid Then
                 p2.Close()
                 aryPopup.Remove(p2)

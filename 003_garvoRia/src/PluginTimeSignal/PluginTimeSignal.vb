@@ -89,6 +89,8 @@ Public Class PluginTimeSignal
         AddHandler mnuMenu.Click, AddressOf TimerSignal
         mnuMenu.Text = Me.Name
         mnuMenu.ToolTipText = Me.Description
+        ' The check mark shows the saved setting.
+        mnuMenu.Checked = New Settings().SettingRead().flgTimeSignal
 
         mnuChangeSound.Text = "アラーム音変更"
         mnuMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {mnuChangeSound})

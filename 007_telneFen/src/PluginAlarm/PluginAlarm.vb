@@ -219,7 +219,7 @@ Public Class PluginAlarm
                     ' Arms the automatic stop checked below.
                     flgAlarmAlertStop = True
                 End If
-            ElseIf flgAlarm = True And flgAlarmAlert = True Then
+            ElseIf flgAlarmAlert = True Then
                 Dim s As Integer = intHour 'hour
                 Dim m As Integer = intMinute 'minute
                 ' The time is moved ten seconds back, so the same five-second window matches 10 to
@@ -269,7 +269,8 @@ Public Class PluginAlarm
                 Dim ALamFromTo As Integer = Format(sha, "00") & Format(mim, "00") & Format(sek, "00")
 
                 If alarm500FromTo >= alarmFromTo And alarmFromTo >= ALamFromTo Then
-                    ' Releases the single-alarm lock, so slots can fire again.
+                    ' Releases the single-alarm lock, so slots can fire again; a one-time slot
+                    ' that switched itself off releases it too.
                     flgAlarmAlert = False
                 End If
             End If
@@ -406,8 +407,8 @@ Public Class PluginAlarm
     End Sub
 
     ''' <summary>
-    ''' Any reply stops the sound and cancels the automatic stop. flgAlarmAlert is still cleared
-    ''' only by Clock.
+    ''' Any reply stops the sound and cancels the automatic stop. flgAlarmAlert is cleared by Clock
+    ''' 10 to 15 seconds after the alarm time, for a one-time slot as well.
     ''' </summary>
     Public Sub ResultMessage(ByVal strMessageid As String) Implements SolmeTix.Plugin.IPlugin_1.ResultMessage
         '-----------------------------------------------------------------------
