@@ -5,11 +5,17 @@ Imports Xunit
 ''' The main window of 001_zalvozo, started in a run folder holding the sample skins.
 ''' </summary>
 <Collection("cwd")>
-Public Class ProgramTests
+Partial Public Class ProgramTests
     Private Class KeyedMain
         Inherits zalvozo.frmMain
         Public Sub Press(ByVal key As Keys)
             OnKeyDown(New KeyEventArgs(key))
+        End Sub
+
+        Public Sub Drag(ByVal dx As Integer, ByVal dy As Integer)
+            OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+            OnMouseMove(New MouseEventArgs(MouseButtons.Left, 0, 10 + dx, 10 + dy, 0))
+            OnMouseUp(New MouseEventArgs(MouseButtons.Left, 1, 10 + dx, 10 + dy, 0))
         End Sub
     End Class
 
