@@ -96,15 +96,17 @@ Partial Public Class ProgramTests
         Using LayOut(New RunFolder())
             Dim main As zalvozo.frmMain = ProgramMain()
             main.mnuDispOption.PerformClick()
-            OpenForm(Of zalvozo.frmDisplayOptionMain)().chkMikire.Checked = True
-            OpenForm(Of zalvozo.frmDisplayOptionMain)().btnOK.PerformClick()
+            Dim dialog As zalvozo.frmDisplayOptionMain = OpenForm(Of zalvozo.frmDisplayOptionMain)()
+            dialog.chkMikire.Checked = True
+            dialog.btnOK.PerformClick()
             Assert.True(New zalvozo.Settings().SettingRead().Mikire)
             Assert.True(main.flgMikire)
 
             main.mnuDispOption.PerformClick()
             Dim saved As String = File.ReadAllText("Setting.xml")
-            OpenForm(Of zalvozo.frmDisplayOptionMain)().chkMikire.Checked = False
-            OpenForm(Of zalvozo.frmDisplayOptionMain)().btnCancel.PerformClick()
+            dialog = OpenForm(Of zalvozo.frmDisplayOptionMain)()
+            dialog.chkMikire.Checked = False
+            dialog.btnCancel.PerformClick()
             Assert.Equal(saved, File.ReadAllText("Setting.xml"))
             Assert.Null(OpenForm(Of zalvozo.frmDisplayOptionMain)())
             main.Close()
@@ -119,13 +121,8 @@ Partial Public Class ProgramTests
             Dim dialog As zalvozo.frmDisplayOptionMain = OpenForm(Of zalvozo.frmDisplayOptionMain)()
             dialog.TabControl1.SelectedTab = dialog.tabEtc
             Dim link As String = Environment.GetFolderPath(Environment.SpecialFolder.Startup) & "\zalvozo.lnk"
-            ' Each button ends with a message box: a timer closes it once it shows.
-            Dim closer As New Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
-                                        If box IsNot Nothing Then box.Close()
-                                    End Sub
-            closer.Start()
+            ' Each button ends with a message box.
+            Dim closer As Timer = StartModalCloser()
             dialog.btnStartUpInstall.PerformClick()
             Assert.True(File.Exists(link))
             dialog.btnStartUpUninstall.PerformClick()

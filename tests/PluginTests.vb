@@ -89,14 +89,8 @@ Public Class PluginTests
         Dim g As New KeyedInputTime
         g.strAlarm = "00:00:00"
         g.Show()
-        ' The refusal is a message box: a timer closes it once it shows.
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each open As Form In Application.OpenForms
-                                        If open IsNot g AndAlso open.Modal Then open.Close() : Exit For
-                                    Next
-                                End Sub
-        closer.Start()
+        ' The refusal is a message box.
+        Dim closer As Timer = StartModalCloser()
         g.Press(Keys.D2, Keys.D5, Keys.D0, Keys.D0, Keys.Enter)
         closer.Stop()
         Assert.Equal("00:00:00", g.strAlarm)

@@ -29,6 +29,21 @@ Public Class TestHost
 End Class
 
 ''' <summary>
+''' Closes each message box once it shows, so that a test can go on past one; Stop it when done.
+''' </summary>
+Public Module ModalCloser
+    Public Function StartModalCloser() As Timer
+        Dim closer As New Timer With {.Interval = 200}
+        AddHandler closer.Tick, Sub()
+                                    Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal)
+                                    If box IsNot Nothing Then box.Close()
+                                End Sub
+        closer.Start()
+        Return closer
+    End Function
+End Module
+
+''' <summary>
 ''' Runs a test in a fresh current directory holding a Plugin folder, as the program's run folder
 ''' does; tests that use it share one collection, so they never run at once.
 ''' </summary>

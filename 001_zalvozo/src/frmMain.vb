@@ -874,7 +874,7 @@ ByVal hwndCallback As Integer) As Integer
         mnuPopup.PerformLayout()
         For Each item As ToolStripItem In mnuPopup.Items
             Dim menuItem As ToolStripMenuItem = TryCast(item, ToolStripMenuItem)
-            If menuItem IsNot Nothing AndAlso menuItem.ShortcutKeys <> Keys.None Then
+            If menuItem IsNot Nothing Then
                 Dim shortcut As Keys = menuItem.ShortcutKeys
                 menuItem.ShortcutKeys = Keys.None
                 menuItem.ShortcutKeys = shortcut

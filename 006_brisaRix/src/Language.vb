@@ -2,8 +2,8 @@ Imports System.IO
 Imports System.Xml.Serialization
 
 ''' <summary>
-''' The stopwatch's menu and tooltip texts, read from Plugin/PluginSTW&lt;lang&gt;.xml; an entry missing from
-''' the file keeps the Japanese default.
+''' The stopwatch's menu and tooltip texts, read from Plugin/PluginSTW&lt;lang&gt;.xml; an entry
+''' missing from the file keeps the Japanese default.
 ''' </summary>
 Public Class Language
     Public PluginName As String = "ストップウォッチ"
