@@ -166,16 +166,16 @@ Partial Public Class ProgramTests
     <Fact>
     Public Sub PopupWithAnOpenIdReplacesItAndItsClickReachesThePlugin()
         Using run As RunFolder = LayOut(New RunFolder())
-            File.Copy(GetType(garvoRia.Settings).Assembly.Location, Path.Combine(run.Path, "Plugin", "garvoRia.dll"))
+            File.Copy(GetType(telneFen.Settings).Assembly.Location, Path.Combine(run.Path, "Plugin", "telneFen.dll"))
             Dim main As zalvozo.frmMain = ProgramMain()
-            Dim plugin As garvoRia.PluginTimeSignal.PluginTimeSignal = CType(GetType(zalvozo.frmMain).GetField("plugins", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), Object())(0)
-            main.ShowMessage(plugin, "title", "first", -1, "TimeSignal")
-            main.ShowMessage(plugin, "title", "second", -1, "TimeSignal")
+            Dim plugin As telneFen.PluginAlarm.PluginAlarm = CType(GetType(zalvozo.frmMain).GetField("plugins", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), Object())(0)
+            main.ShowMessage(plugin, "title", "first", -1, "Alarm")
+            main.ShowMessage(plugin, "title", "second", -1, "Alarm")
             Assert.Equal("second", OpenPopups().Single().strMessage)
 
-            plugin.flgTimeSignal = True
+            plugin.flgAlarmAlertStop = True
             Raise(OpenPopups().Single().lblMessage, "OnClick", EventArgs.Empty)
-            Assert.False(plugin.flgTimeSignal)
+            Assert.False(plugin.flgAlarmAlertStop)
             Assert.Empty(OpenPopups())
             main.Close()
         End Using

@@ -19,6 +19,7 @@ Public Class PluginTests
             plugin.Clock(2026, 1, 1, 5, 14, 59, 59)
             Assert.Empty(host.Messages)
             plugin.Clock(2026, 1, 1, 5, 15, 0, 0)
+            plugin.ResultMessage("TimeSignal")
             plugin.Clock(2026, 1, 1, 5, 15, 0, 1)
             plugin.Clock(2026, 1, 1, 5, 15, 0, 30)
             Assert.Equal({"15時になりました"}, host.Messages)

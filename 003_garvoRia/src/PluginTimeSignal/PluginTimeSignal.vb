@@ -17,8 +17,8 @@ Public Class PluginTimeSignal
     Private mnuMenu As New ToolStripMenuItem()
     Private mnuChangeSound As New ToolStripMenuItem()
     ''' <summary>
-    ''' True from the moment a chime starts until ResultMessage or the reset window clears it, so
-    ''' repeated Clock calls inside one start window play only one chime.
+    ''' True from the moment a chime starts until the reset window (hh:00:10 to hh:00:15) clears it,
+    ''' so repeated Clock calls inside one start window play only one chime.
     ''' </summary>
     Public flgTimeSignal As Boolean = False '時報実行中フラグ
     Dim settingPlugin As Settings
@@ -149,7 +149,8 @@ Public Class PluginTimeSignal
             If intStartTime >= intEndTime And intEndTime >= intBreakTime And flgTimeSignal = False Then
                 flgTimeSignal = True
                 PlaySound(strSoundTimeSignal)
-                ' ResultMessage clears the flag and stops the sound whatever id it receives.
+                ' ResultMessage stops the sound whatever id it receives; the flag stays set until
+                ' the reset window, so a reply inside the start window does not chime again.
                 _host.ShowMessage(Me, "時報", intHour.ToString & "時になりました", 3, "TimeSignal")
             End If
         ElseIf settingPlugin.flgTimeSignal = True And flgTimeSignal = True Then
@@ -251,8 +252,7 @@ Public Class PluginTimeSignal
     'メッセージから結果を受け取る(フックのパス名、結果)
     '***************************************
     Public Sub ResultMessage(ByVal Messageid As String) Implements IPlugin_1.ResultMessage
-        ' Any message result ends the current chime; Messageid is not checked.
-        flgTimeSignal = False
+        ' Any message result stops the current chime; Messageid is not checked.
         StopSound()
     End Sub
     '***************************************
