@@ -140,10 +140,10 @@ Public Class STW
     Private Sub STW_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim sInstance As New Settings
         Dim setting As Settings = sInstance.SettingRead
-        ' Location is set before the first draw because SetFormBitmap places the window at
-        ' Location.
         ' Manual keeps the saved position: Mono applies CenterScreen after Load.
         Me.StartPosition = FormStartPosition.Manual
+        ' Location is set before the first draw because SetFormBitmap places the window at
+        ' Location.
         Me.Location = setting.Position
         ImageDrawMain()
         Dim lang As New Language
