@@ -298,8 +298,9 @@ void *GetModuleHandle(const char *name) {
 
 /* ---- winmm ---- */
 
-long long timeGetTime(void) {
-    return now_ms();
+/* A DWORD: milliseconds since start, wrapping every 2^32 ms as on Windows. */
+uint32_t timeGetTime(void) {
+    return (uint32_t)now_ms();
 }
 
 #define MCIERR_UNRECOGNIZED_COMMAND 261

@@ -139,6 +139,23 @@ Public Class ClockTests
         Dim loaded As Hashtable = reader.HashtableLoad(dir & "/out/Skin.dat")
         Assert.Equal(Color.Blue.ToArgb(), CType(CType(loaded("square"), AllObject).Obj, Bitmap).GetPixel(3, 3).ToArgb())
         Assert.Equal("<Skin/>", File.ReadAllText(dir & "/out/Skin.xml"))
+
+        ' A data file holding another class than a skin's is refused.
+        Dim foreign As New Hashtable
+        foreign("list") = New AllObject With {.Obj = New ArrayList}
+        writer.AllObjectSave(dir & "/Foreign", foreign, False, True)
+        Assert.Empty(reader.HashtableLoad(dir & "/Foreign.dat"))
+
+        ' A folder of single objects loads each good file, whichever file fails before it.
+        Dim objects As New Hashtable
+        For Each id As String In {"a", "b", "c", "d"}
+            objects(id) = New AllObject With {.Id = id}
+        Next
+        writer.AllObjectSave(dir & "/objs/", objects)
+        File.WriteAllText(dir & "/objs/bad.dat", "not an object")
+        Dim folder As New Hashtable
+        reader.AllObjectLoad(dir & "/objs/", folder)
+        Assert.Equal(4, folder.Count)
         Directory.Delete(dir, True)
     End Sub
 

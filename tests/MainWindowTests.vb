@@ -97,6 +97,13 @@ Partial Public Class ProgramTests
             Dim main As zalvozo.frmMain = ProgramMain()
             main.mnuDispOption.PerformClick()
             Dim dialog As zalvozo.frmDisplayOptionMain = OpenForm(Of zalvozo.frmDisplayOptionMain)()
+            ' A drag past the screen's edge brings the frame back inside, and the dialog with it.
+            Dim frame As zalvozo.frmDisplayOptionBase = OpenForm(Of zalvozo.frmDisplayOptionBase)()
+            Dim offset As New Size(dialog.Left - frame.Left, dialog.Top - frame.Top)
+            Raise(frame, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 200, 10, 0))
+            Raise(frame, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 3200, 3010, 0))
+            Raise(frame, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 3200, 3010, 0))
+            Assert.Equal(frame.Location + offset, dialog.Location)
             dialog.chkMikire.Checked = True
             dialog.btnOK.PerformClick()
             Assert.True(New zalvozo.Settings().SettingRead().Mikire)
@@ -141,7 +148,31 @@ Partial Public Class ProgramTests
             other.PerformClick()
             main.mnuAbout.PerformClick()
             Assert.Equal(other.Text, OpenForm(Of zalvozo.frmAboutMain)().lblSkinName.Text)
-            OpenForm(Of zalvozo.frmAboutBase)().Close()
+            ' Closing the text, as Esc does, closes the base window at its next redraw.
+            OpenForm(Of zalvozo.frmAboutMain)().Close()
+            Raise(OpenForm(Of zalvozo.frmAboutBase)(), "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 0))
+            Assert.Null(OpenForm(Of zalvozo.frmAboutBase)())
+            main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThirtySecondAnimationsRestartAtTheHalfMinute()
+        Using LayOut(New RunFolder())
+            Dim s As New zalvozo.Settings
+            s.NoStartUpGimmick = True
+            s.SettingWrite()
+            Dim main As New KeyedMain
+            main.Show()
+            Dim slots As Hashtable = GetType(zalvozo.frmMain).GetField("intAnimationListNormal", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main)
+            Dim watch As Stopwatch = Stopwatch.StartNew()
+            ' No message loop runs here, so no animation step moves a slot between a tick and the check.
+            Do
+                main.tmrMain_Tick(Nothing, Nothing)
+                Threading.Thread.Sleep(50)
+            Loop Until slots(2) = 0 Or watch.ElapsedMilliseconds > 31000
+            Assert.Equal(0, slots(2))
+            Assert.Equal(-1, slots(1))
             main.Close()
         End Using
     End Sub

@@ -140,6 +140,14 @@ Partial Public Class ProgramTests
             splash.Show()
             Assert.Equal(New Point(Screen.PrimaryScreen.WorkingArea.Width - splash.Width - 3, 0), splash.Location)
             splash.Close()
+
+            ' With the splash screen turned off, no splash picture shows.
+            s.SplashScreen = True
+            s.SettingWrite()
+            Dim pictures As Integer = Application.OpenForms.OfType(Of zalvozo.frmSplashMain)().Count()
+            Dim off As New zalvozo.frmSplashBase
+            off.Show()
+            Assert.Equal(pictures, Application.OpenForms.OfType(Of zalvozo.frmSplashMain)().Count())
         End Using
     End Sub
 

@@ -198,12 +198,17 @@ Imports Plugin_1
 
                 strDir = strTemp2.Substring(0, (strTemp2.Length - strFName.Length))
 
-                AllObj = LoadFromBinaryFile(strTemp2)
-                hasObj.Add(AllObj.Id, AllObj)
+                ' A file that fails to load, or repeats an Id, is left out; the files after it
+                ' still load.
+                Try
+                    AllObj = LoadFromBinaryFile(strTemp2)
+                    hasObj.Add(AllObj.Id, AllObj)
 
-                strTemp += AllObj.Id + vbTab
-                strTemp += AllObj.AliasName + vbTab
-                strTemp += AllObj.Name + vbCrLf
+                    strTemp += AllObj.Id + vbTab
+                    strTemp += AllObj.AliasName + vbTab
+                    strTemp += AllObj.Name + vbCrLf
+                Catch ex As Exception
+                End Try
             Next
 
         Catch ex As Exception

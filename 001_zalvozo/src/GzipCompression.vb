@@ -127,7 +127,9 @@ Friend Class GzipCompression
         Dim gzipsSize As Integer
         Dim gzipSize As Integer
         For i As Integer = 0 To (fileCount - 1)
-            filePass = dstPath + "/" + br.ReadString    ' ファイル名の読み込み
+            ' Only the entry's file name is kept, as Compress stores it, so no entry is written
+            ' outside dstPath.
+            filePass = dstPath + "/" + System.IO.Path.GetFileName(br.ReadString)    ' ファイル名の読み込み
             gzipsSize = br.ReadInt32                    ' 元サイズの読み込み（圧縮前）
             gzipSize = br.ReadInt32                     ' 圧縮サイズの読み込み（圧縮後）
             Dim gzipData(gzipSize) As Byte

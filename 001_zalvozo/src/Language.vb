@@ -157,7 +157,7 @@ Public Class Language
 
         Try
 
-            Dim fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Open)
+            Dim fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             SettingRead = DirectCast(SettingSerializer.Deserialize(fs), Language)
             fs.Close()
 

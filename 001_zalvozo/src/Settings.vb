@@ -318,7 +318,7 @@ Public Class Settings
         ' or malformed and the exception is swallowed.
         Dim SettingTemp As New Settings
         Try
-            Using myReadFileStream As New FileStream("Setting.xml", FileMode.Open)
+            Using myReadFileStream As New FileStream("Setting.xml", FileMode.Open, FileAccess.Read)
                 SettingTemp = DirectCast(testSerializer.Deserialize(myReadFileStream), Settings)
             End Using
         Catch

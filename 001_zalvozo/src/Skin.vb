@@ -26,7 +26,7 @@ Public Class Skin
         Dim SettingSerializer As New XmlSerializer(GetType(Skin))
         SettingRead = New Skin()
         Try
-            Using fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Open)
+            Using fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 SettingRead = DirectCast(SettingSerializer.Deserialize(fs), Skin)
             End Using
         Catch

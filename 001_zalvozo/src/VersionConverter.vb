@@ -1,6 +1,7 @@
 ''' <summary>
 ''' Binds the AllObject and Hashtable stored in Skin.dat and Sound.dat to this program's types,
-''' whatever assembly wrote the file; other types take the formatter's own binding.
+''' whatever assembly wrote the file, and the Bitmap that an image entry holds; any other type is
+''' refused, so a data file can create no object of another class.
 ''' </summary>
 Public Class VersionConverter
     Inherits System.Runtime.Serialization.SerializationBinder
@@ -11,7 +12,9 @@ Public Class VersionConverter
                 Return GetType(AllObject)
             Case "Hashtable"
                 Return GetType(Hashtable)
+            Case "Bitmap"
+                Return GetType(Bitmap)
         End Select
-        Return Nothing
+        Throw New System.Runtime.Serialization.SerializationException(typeName)
     End Function
 End Class

@@ -13,6 +13,10 @@ Public Class frmAboutBase
     Private intPointY As Integer
     Private pntMouse As Point
     ''' <summary>
+    ''' The text form that Load shows; frmAboutMain itself gives a new form once that one is disposed.
+    ''' </summary>
+    Private frmText As frmAboutMain
+    ''' <summary>
     ''' The working area is read once, at construction, so the drag clamp always uses the screen the
     ''' form was on at that time.
     ''' </summary>
@@ -123,6 +127,7 @@ Public Class frmAboutBase
 
     Private Sub frmAboutBase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call ImageDrawMain()    'メイン部の描画
+        frmText = frmAboutMain
         ' Location is set after Show because the CenterScreen start position of frmAboutMain would
         ' otherwise decide where it appears. Owning it keeps it above this window.
         frmAboutMain.Owner = Me
@@ -185,8 +190,9 @@ Public Class frmAboutBase
 
     Private Sub ImageDrawMain()
         ' Closing frmAboutMain, for example with Esc, also closes this window on the next redraw.
-        If (frmAboutMain.IsDisposed = True) Then
+        If frmText IsNot Nothing AndAlso frmText.IsDisposed Then
             Me.Close()
+            Exit Sub
         End If
         Dim g As Graphics
         ' Drawing goes onto a copy so about_base itself stays unchanged.

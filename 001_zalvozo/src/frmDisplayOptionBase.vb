@@ -310,6 +310,8 @@ Public Class frmDisplayOptionBase
             If Me.Left < 0 Then
                 Me.Left = 0
             End If
+            ' The hosted form follows the frame back inside the limits.
+            frmSub.Location = New Point(Location.X + bmpPL.Width, Location.Y + bmpPT.Height + 5)
         End If
         flgMove = False
         flgSizeX = False

@@ -1614,8 +1614,8 @@ ByVal hwndCallback As Integer) As Integer
             If intOldSec <> iSecond Then
                 REM 秒数が違った場合何かする
                 If iSecond = 0 Or iSecond = 30 Then
-                    ' Slot 1 restarts at :00 and :30 of every minute.
-                    intAnimationListNormal(1) = 0
+                    ' Slot 2, the 30-second one, restarts at :00 and :30 of every minute.
+                    intAnimationListNormal(2) = 0
                 End If
 
                 If iSecond = 0 Then

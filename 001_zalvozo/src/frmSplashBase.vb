@@ -102,6 +102,7 @@ Public NotInheritable Class frmSplashBase
     Private Sub frmSplash_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If appSettings.SplashScreen = True Then
             Me.Close()
+            Exit Sub
         End If
         CheckForIllegalCrossThreadCalls = False
         Dim arlSplash As ArrayList = getSplashList()

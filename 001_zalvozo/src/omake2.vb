@@ -140,8 +140,10 @@ Public Class omake2
     '表示
     Private Sub ImageDrawMain()
         '終了確認
-        If frmAboutMain.IsDisposed = True Then
+        ' The form itself, not frmAboutMain, which gives a new form once that one is disposed.
+        If My.Forms.m_frmAboutMain IsNot Nothing AndAlso My.Forms.m_frmAboutMain.IsDisposed Then
             Me.Close()
+            Exit Sub
         End If
 
         ' A clone is drawn and then disposed, leaving the resource image untouched.

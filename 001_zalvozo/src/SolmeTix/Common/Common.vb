@@ -6,7 +6,7 @@ Public Class Subroutine
     ''' <remarks>
     ''' タイムキャプチャー
     ''' </remarks>
-    Public Declare Function timeGetTime Lib "winmm.dll" () As Long
+    Public Declare Function timeGetTime Lib "winmm.dll" () As UInteger
     ''' <summary>
     ''' アプリケーション機能で時間待ちを行います。
     ''' </summary>
@@ -20,11 +20,11 @@ Public Class Subroutine
     ''' 分解能を上げると、実行体への負担が大きくなります。
     ''' </remarks>
     Public Shared Sub Wait(ByVal waittime As Long)
-        ' Elapsed time is the difference from the start tick. A zero or negative waittime returns
-        ' at once, without pumping any messages.
+        ' Elapsed time is the difference from the start tick, taken modulo 2^32 as the 32-bit tick
+        ' count wraps. A zero or negative waittime returns at once, without pumping any messages.
         Dim st As Long
         st = timeGetTime()
-        While Not timeGetTime() - st >= waittime
+        While Not ((timeGetTime() - st) And &HFFFFFFFFL) >= waittime
             ' Pumping messages keeps the UI responsive, but it also lets other event handlers run
             ' in the middle of this wait.
             Application.DoEvents()
