@@ -23,6 +23,12 @@ Public Class PluginTests
             plugin.Clock(2026, 1, 1, 5, 15, 0, 1)
             plugin.Clock(2026, 1, 1, 5, 15, 0, 30)
             Assert.Equal({"15時になりました"}, host.Messages)
+
+            ' At midnight the break time, five seconds back, lies in the day before.
+            Dim midnight As New garvoRia.PluginTimeSignal.PluginTimeSignal
+            midnight.Host = host
+            midnight.Clock(2026, 1, 4, 6, 0, 0, 2)
+            Assert.Equal({"15時になりました", "0時になりました"}, host.Messages)
         End Using
     End Sub
 

@@ -47,9 +47,9 @@ Public Class Language
         ' swallowed below.
         SettingRead = New Language
         Try
-            Dim fs1 As New FileStream(strFileName, FileMode.Open)
-            SettingRead = CType(xs1.Deserialize(fs1), Language)
-            fs1.Close()
+            Using fs1 As New FileStream(strFileName, FileMode.Open)
+                SettingRead = CType(xs1.Deserialize(fs1), Language)
+            End Using
         Catch
         End Try
     End Function

@@ -65,9 +65,9 @@ Public Class Settings
         ' Lang Nothing.
         SettingRead = New Settings
         Try
-            Dim fs1 As New FileStream("Plugin/PluginTimeSignal.xml", FileMode.Open)
-            SettingRead = CType(xs1.Deserialize(fs1), Settings)
-            fs1.Close()
+            Using fs1 As New FileStream("Plugin/PluginTimeSignal.xml", FileMode.Open)
+                SettingRead = CType(xs1.Deserialize(fs1), Settings)
+            End Using
         Catch
         End Try
     End Function

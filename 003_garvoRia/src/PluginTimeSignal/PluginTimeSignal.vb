@@ -146,7 +146,8 @@ Public Class PluginTimeSignal
             intBreakTime = CInt(Format(hour4, "00") & Format(minute4, "00") & _
             Format(second4, "00"))
             '開始時刻から中止時刻以内である場合はアラーム実行
-            If intStartTime >= intEndTime And intEndTime >= intBreakTime And flgTimeSignal = False Then
+            ' A break time above the start time lies in the day before, as at 00:00:02.
+            If intStartTime >= intEndTime And (intEndTime >= intBreakTime Or intBreakTime > intStartTime) And flgTimeSignal = False Then
                 flgTimeSignal = True
                 PlaySound(strSoundTimeSignal)
                 ' ResultMessage stops the sound whatever id it receives; the flag stays set until
@@ -202,8 +203,8 @@ Public Class PluginTimeSignal
             Format(second4, "00"))
             ' Same test applied to now minus 10 seconds, so the flag clears only between hh:00:10
             ' and hh:00:15. At 14:00:12, Start is 140002, End is 140000 and Break is 135957, so
-            ' the flag clears.
-            If intStartTime >= intEndTime And intEndTime >= intBreakTime Then
+            ' the flag clears; at 00:00:12 Break is 235957, in the day before, and it clears too.
+            If intStartTime >= intEndTime And (intEndTime >= intBreakTime Or intBreakTime > intStartTime) Then
                 flgTimeSignal = False
             End If
         End If
