@@ -93,6 +93,13 @@ Public Class PluginTests
         f.Press(Keys.D0, Keys.D7, Keys.D3, Keys.D5, Keys.Enter)
         Assert.Equal("07:35:00", f.strAlarm)
 
+        ' Clear, the Delete key, sets the time back to 00:00.
+        Dim c As New KeyedInputTime
+        c.strAlarm = "07:35:00"
+        c.Show()
+        c.Press(Keys.Delete, Keys.Enter)
+        Assert.Equal("00:00:00", c.strAlarm)
+
         Dim g As New KeyedInputTime
         g.strAlarm = "00:00:00"
         g.Show()

@@ -294,10 +294,10 @@ Public Class InputTime
                 Return
             ElseIf intNum = 16 Then 'Clear
                 intInput(4) = 0
-                intInput(3) = 4
+                intInput(3) = 0
                 intInput(2) = 0
                 intInput(1) = 0
-                lblResult.Text = intInput(4).ToString & intInput(3).ToString & "分" & intInput(2).ToString & intInput(1).ToString & "秒"
+                lblResult.Text = intInput(4).ToString & intInput(3).ToString & "時" & intInput(2).ToString & intInput(1).ToString & "分"
             End If
         End If
         sndAlarm.PlaySound(sndAlarm.strSoundInput)

@@ -45,14 +45,14 @@ Public Class Language
             System.Xml.Serialization.XmlSerializer(GetType(Language))
 
         '書き込むファイルを開く(UTF-8 BOM無し)  
-        Dim fs As New System.IO.FileStream(strFileName, _
+        Using fs As New System.IO.FileStream(strFileName, _
             System.IO.FileMode.Create)
 
-        'シリアル化し、XMLファイルに保存する  
-        serializer.Serialize(fs, Me)
+            'シリアル化し、XMLファイルに保存する  
+            serializer.Serialize(fs, Me)
 
-        '閉じる  
-        fs.Close()
+            '閉じる  
+        End Using
     End Sub
     ''' <summary>
     ''' 言語設定を取り出します

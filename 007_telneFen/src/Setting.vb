@@ -82,11 +82,11 @@ Public Class Settings
         'Settings クラスの XmlSerializer を作成
         Dim xs As XmlSerializer = New XmlSerializer(GetType(Settings))
         'ファイルを開く
-        Dim fs As FileStream = New FileStream("Plugin/PluginAlarm.xml", FileMode.Create)
-        'シリアル化し、XML ファイルに保存する
-        xs.Serialize(fs, Me)
-        '閉じる
-        fs.Close()
+        Using fs As FileStream = New FileStream("Plugin/PluginAlarm.xml", FileMode.Create)
+            'シリアル化し、XML ファイルに保存する
+            xs.Serialize(fs, Me)
+            '閉じる
+        End Using
 
     End Sub
 
@@ -104,11 +104,11 @@ Public Class Settings
         Dim settings_ As New Settings()
         Try
             'ファイルを開く
-            Dim fs As New FileStream("Plugin/PluginAlarm.xml", FileMode.Open)
-            '逆シリアル化して読み込む
-            settings_ = CType(xs.Deserialize(fs), Settings)
-            '閉じる
-            fs.Close()
+            Using fs As New FileStream("Plugin/PluginAlarm.xml", FileMode.Open)
+                '逆シリアル化して読み込む
+                settings_ = CType(xs.Deserialize(fs), Settings)
+                '閉じる
+            End Using
 
         Catch
 

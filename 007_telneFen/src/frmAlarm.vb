@@ -268,6 +268,7 @@ Public Class frmAlarm
         If objOpenFileDialog.ShowDialog() = DialogResult.OK Then
             objAlarmSettings(idx).SoundAlarm = objOpenFileDialog.FileName
         End If
+        objOpenFileDialog.Dispose()
 
         DisplayReload()
     End Sub
@@ -290,6 +291,8 @@ Public Class frmAlarm
         ' The value is copied back however the dialog was closed, so InputTime decides what a
         ' cancel leaves in strAlarm.
         objAlarmSettings(idx).strAlarm = frm.strAlarm
+        ' A form shown with ShowDialog is not disposed when it closes.
+        frm.Dispose()
 
         DisplayReload()
 
