@@ -290,10 +290,14 @@ Imports Plugin_1
         Dim bf As New BinaryFormatter()
         'デシリアル化して読み込む
         bf.Binder = New VersionConverter
-        Dim obj As Object = bf.Deserialize(fs)
-
-        fs.Close()
-        File.Delete(path)
+        Dim obj As Object
+        ' The decrypted copy is closed and deleted even when it cannot be read.
+        Try
+            obj = bf.Deserialize(fs)
+        Finally
+            fs.Close()
+            File.Delete(path)
+        End Try
 
         Return obj
 

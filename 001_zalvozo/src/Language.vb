@@ -141,9 +141,9 @@ Public Class Language
     ''' </summary>
     Public Sub SettingWrite(ByVal strFileName As String)
         Dim SettingSerializer As New XmlSerializer(GetType(Language))
-        Dim fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Create)
-        SettingSerializer.Serialize(fs, Me)
-        fs.Close()
+        Using fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Create)
+            SettingSerializer.Serialize(fs, Me)
+        End Using
     End Sub
 
     ''' <summary>
@@ -157,9 +157,9 @@ Public Class Language
 
         Try
 
-            Dim fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            SettingRead = DirectCast(SettingSerializer.Deserialize(fs), Language)
-            fs.Close()
+            Using fs As New System.IO.FileStream(strFileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                SettingRead = DirectCast(SettingSerializer.Deserialize(fs), Language)
+            End Using
 
 
         Catch

@@ -195,12 +195,15 @@ Public Class frmAboutBase
             Exit Sub
         End If
         Dim g As Graphics
-        ' Drawing goes onto a copy so about_base itself stays unchanged.
-        Dim bmp As Bitmap = CType(My.Resources.about_base.Clone, Bitmap)
+        ' My.Resources gives a new bitmap on each access, so drawing leaves about_base unchanged;
+        ' each one is disposed once drawn.
+        Dim bmp As Bitmap = My.Resources.about_base
         g = Graphics.FromImage(bmp)
 
         If ((0 <= pntMouse.Y And pntMouse.Y <= 18) And (350 <= pntMouse.X And pntMouse.X < 394)) Then
-            g.DrawImage(My.Resources.about_close_push, 350, 0)
+            Using push As Bitmap = My.Resources.about_close_push
+                g.DrawImage(push, 350, 0)
+            End Using
         End If
         ' A failed update is ignored, and the next mouse move redraws the window.
         Try

@@ -257,9 +257,9 @@ Public Class frmDisplayOptionBase
         If flgSizeX = True Or flgSizeY = True Then
             ' The new size is the size at the grab plus the pointer's offset from the grab point.
             ' For example, grabbing at x=295 on a 300-wide frame and moving to x=345 gives a width
-            ' of 350.
-            If flgSizeY = True Then intMeHeight = e.Y - intPointY + intMeHeightC
-            If flgSizeX = True Then intMeWidth = e.X - intPointX + intMeWidthC
+            ' of 350. A left or top edge moves the window, so its offset is already in the base.
+            If flgSizeY = True Then intMeHeight = IIf(flgMove, 0, e.Y - intPointY) + intMeHeightC
+            If flgSizeX = True Then intMeWidth = IIf(flgMove, 0, e.X - intPointX) + intMeWidthC
             If intMinWidth > intMeWidth Then
                 intMeWidth = intMinWidth
             End If
@@ -336,10 +336,14 @@ Public Class frmDisplayOptionBase
         g5.DrawImage(bmpPL, 0, My.Resources.PLT.Height, bmpPL.Width, intMeHeight - My.Resources.PLT.Height - My.Resources.PLB.Height)
         g5.DrawImage(bmpPR, intMeWidth - bmpPR.Width, My.Resources.PRT.Height, bmpPR.Width, intMeHeight - My.Resources.PRT.Height - My.Resources.PRB.Height)
         ' The interior is filled using the edge tile sizes, so the border strips stay outside it.
-        g5.FillRectangle(New SolidBrush(colBackColor), My.Resources.PL.Width, My.Resources.PT.Height, intMeWidth - My.Resources.PR.Width - My.Resources.PL.Width, intMeHeight - My.Resources.PB.Height - My.Resources.PT.Height)
+        Dim back As New SolidBrush(colBackColor)
+        g5.FillRectangle(back, My.Resources.PL.Width, My.Resources.PT.Height, intMeWidth - My.Resources.PR.Width - My.Resources.PL.Width, intMeHeight - My.Resources.PB.Height - My.Resources.PT.Height)
         Dim FontC As New Font("ＭＳ ゴシック", 12, FontStyle.Bold)
         Dim blue As SolidBrush = New SolidBrush(Color.Black)
         g5.DrawString(frmSub.Text, FontC, blue, 20, 5)
+        back.Dispose()
+        FontC.Dispose()
+        blue.Dispose()
         Dim bmp2 As New Bitmap(intMeWidth, intMeHeight + 5)
         Dim g3 As Graphics = Graphics.FromImage(bmp2)
         ' The frame is drawn 5 pixels lower on a taller bitmap, which leaves a transparent 5-pixel

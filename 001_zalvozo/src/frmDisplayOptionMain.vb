@@ -266,14 +266,18 @@ Public Class frmDisplayOptionMain
 
         ' The path is relative, so it resolves against the current working directory.
         If IO.File.Exists("img/" & CStr(lstSplashList.SelectedItem)) Then
+            clsBitmap.Dispose()
             clsBitmap = New System.Drawing.Bitmap("img/" & CStr(lstSplashList.SelectedItem))
         End If
 
+        ' Each bitmap that is not shown is disposed, so its image file is not kept open.
         If clsBitmap.Width < 200 Then
+            clsBitmap.Dispose()
             clsBitmap = New System.Drawing.Bitmap(200, 1)
         Else
 
             picSplashImage.SizeMode = PictureBoxSizeMode.Zoom
+            If picSplashImage.Image IsNot Nothing Then picSplashImage.Image.Dispose()
             picSplashImage.Image = clsBitmap
         End If
 

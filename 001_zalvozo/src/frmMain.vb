@@ -1205,6 +1205,7 @@ ByVal hwndCallback As Integer) As Integer
         REM <透過処理終了
 
         g.DrawImage(secondPanel, New Rectangle(0, 0, CType(secondPanel.Width * i, Integer), CType(secondPanel.Height * i, Integer)), 0, 0, secondPanel.Width, secondPanel.Height, GraphicsUnit.Pixel, ia)
+        ia.Dispose()
 
         REM マウスがあればちょっとだけ透過
         If flgDesktopPinning = True And flgClickThrough = True Then

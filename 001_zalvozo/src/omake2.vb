@@ -146,8 +146,9 @@ Public Class omake2
             Exit Sub
         End If
 
-        ' A clone is drawn and then disposed, leaving the resource image untouched.
-        Dim btpOs As Bitmap = DirectCast(My.Resources.sp.Clone, Bitmap)            'リソース1番目を格納
+        ' My.Resources gives a new bitmap on each access; it is drawn and then disposed, leaving the
+        ' resource image untouched.
+        Dim btpOs As Bitmap = My.Resources.sp            'リソース1番目を格納
         Dim grpOs As Graphics = System.Drawing.Graphics.FromImage(btpOs)
         ' A failed update is ignored and the previous image stays on screen.
         Try
