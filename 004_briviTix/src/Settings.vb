@@ -65,9 +65,9 @@ Public Class Settings
         Dim clsSettings As New Settings
         ' Any error, such as a missing file or bad XML, is ignored and defaults are returned.
         Try
-            Dim fs As New FileStream("Plugin/PluginNTP.xml", FileMode.Open)
-            clsSettings = CType(clsSerializer.Deserialize(fs), Settings)
-            fs.Close()
+            Using fs As New FileStream("Plugin/PluginNTP.xml", FileMode.Open)
+                clsSettings = CType(clsSerializer.Deserialize(fs), Settings)
+            End Using
         Catch
         End Try
         Return clsSettings
