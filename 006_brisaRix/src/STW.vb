@@ -232,10 +232,11 @@ Public Class STW
         ' Pause is logged after Stop, so the elapsed time is the final one. Reset writes no log
         ' line.
         postLog("Pause")
+        ' Stopping or resetting drops any held split, so this draw and later ones show the
+        ' stopwatch's own time.
+        flgTimerSplit = False
         ImageDrawMain()
         My.Computer.Audio.Play(My.Resources.STWsound2, AudioPlayMode.Background)
-        ' Stopping or resetting drops any held split, so later draws show the live time.
-        flgTimerSplit = False
     End Sub
 
     '//-----------------------------------------------------------------------------------------------
@@ -245,9 +246,9 @@ Public Class STW
     Private Sub OnstpwchReset()
         stopWatch.Stop()
         stopWatch.Reset()
+        flgTimerSplit = False
         ImageDrawMain()
         My.Computer.Audio.Play(My.Resources.STWsound2, AudioPlayMode.Background)
-        flgTimerSplit = False
     End Sub
 #End Region
 
@@ -413,6 +414,7 @@ Public Class STW
         ' stopwatch keeps counting. The first draw in Load runs with flgTimerSplit False, so
         ' bmpTimerSplit is set before any split can happen.
         If flgTimerSplit = False Then           'スプリット中じゃないなら
+            If bmpTimerSplit IsNot Nothing Then bmpTimerSplit.Dispose()
             bmpTimerSplit = CreateTimeBitmap(intHour, intMinute, intSecond, intMillisecond)
         End If
         gra.DrawImage(bmpTimerSplit, 60, 40)    'タイマー
@@ -540,6 +542,7 @@ Public Class STW
         intLeft = intLeft + bmpsNum(Int(intMillisecond / 10)).Width
         gra.DrawImage(bmpsNum(intMillisecond - Int(intMillisecond / 10) * 10), intLeft, intBitHeight - bmpsNum(intMillisecond - Int(intMillisecond / 10) * 10).Height)
         intLeft = intLeft + bmpsNum(intMillisecond - Int(intMillisecond / 10) * 10).Width
+        gra.Dispose()
 
         Return bmp
     End Function
