@@ -140,7 +140,8 @@ Public Class omake2
     '表示
     Private Sub ImageDrawMain()
         '終了確認
-        ' The form itself, not frmAboutMain, which gives a new form once that one is disposed.
+        ' The about text that is shown, read from its My.Forms field: reading frmAboutMain would
+        ' make a new form once the shown one is disposed.
         If My.Forms.m_frmAboutMain IsNot Nothing AndAlso My.Forms.m_frmAboutMain.IsDisposed Then
             Me.Close()
             Exit Sub
