@@ -46,7 +46,7 @@ Public Class frmMain
     Private DigitalXml As Hashtable
     Private TextXml As Hashtable
     Private RandomXml As Hashtable
-    Private strBase As SkinBase
+    Private objBase As SkinBase
     Private hasLangXML As Hashtable
 
     Private strSelectLang As String = "" '現在の言語名
@@ -62,7 +62,7 @@ REM マウス移動用
     Private intPointX, intPointY As Integer
 
 REM システム全体の大きさ
-    Private intScale As Double
+    Private dblScale As Double
     Private intBaseSize As Integer = 50
 
 REM アニメーション用時間
@@ -132,12 +132,12 @@ REM Skin変更用メニュー
     Private flgDisplayOut As Boolean
     Private flgNoAnimation As Boolean
     Private flgNoAntialiasing As Boolean
-    Private flgSplashPosition As Integer
+    Private intSplashPosition As Integer
 
     REM コナミコマンド用変数
     Private intKonamiCommand() As Integer = {Keys.Up, Keys.Up, Keys.Down, Keys.Down, Keys.Left, Keys.Right, Keys.Left, Keys.Right, Keys.B, Keys.A}
     Private intKeyInput(9) As Integer
-    Private intDisplayHeight, intDisplayWidth, intDisplayColor As Object
+    Private intDisplayHeight, intDisplayWidth As Integer
 
     REM 時間すらせずにすらずに
     Private flgStopSecondHand As Boolean
@@ -182,20 +182,20 @@ ByVal hwndCallback As Integer) As Integer
     Public Sub ShowMessage(ByVal plugin As Global.SolmeTix.Plugin.IPlugin_1, ByVal strTitle As String, ByVal strMessage As String, ByVal intSecond As Integer, ByVal strMessageid As String) Implements Global.SolmeTix.Plugin.IPluginHost_1.ShowMessage
 
         Dim intWindowNum As Integer = 0
-        Dim aryPopup2 As ArrayList
+        Dim aryPopupCopy As ArrayList
         ' The loop walks a copy because matching popups are removed from aryPopup inside it.
-        aryPopup2 = CType(aryPopup.Clone(), ArrayList)
-        Dim p As frmPopupWindow
-        Dim p2 As frmPopupWindow
-        For Each p2 In aryPopup2
+        aryPopupCopy = CType(aryPopup.Clone(), ArrayList)
+        Dim newPopup As frmPopupWindow
+        Dim oldPopup As frmPopupWindow
+        For Each oldPopup In aryPopupCopy
             ' A popup that has closed is dropped and not counted.
-            If p2.IsDisposed Then
-                aryPopup.Remove(p2)
+            If oldPopup.IsDisposed Then
+                aryPopup.Remove(oldPopup)
                 Continue For
             End If
-            If strMessageid = p2.strMessageid Then
-                p2.Close()
-                aryPopup.Remove(p2)
+            If strMessageid = oldPopup.strMessageid Then
+                oldPopup.Close()
+                aryPopup.Remove(oldPopup)
                 ' A replaced popup is counted and then uncounted, so intWindowNum ends as the
                 ' number of other open popups. For example, 3 open with one matching id gives 2.
                 intWindowNum -= 1
@@ -203,17 +203,17 @@ ByVal hwndCallback As Integer) As Integer
             intWindowNum = intWindowNum + 1
         Next
 
-        aryPopup2.Clear()
+        aryPopupCopy.Clear()
 
-        p = New frmPopupWindow
-        p.strMessageid = strMessageid
-        p.strTitle = strTitle
-        p.strMessage = strMessage
-        p.intSec = intSecond
-        p.intWindowNum = intWindowNum
-        p.strOrderPlugin = plugin.Name
-        p.Show()
-        aryPopup.Add(p)
+        newPopup = New frmPopupWindow
+        newPopup.strMessageid = strMessageid
+        newPopup.strTitle = strTitle
+        newPopup.strMessage = strMessage
+        newPopup.intSec = intSecond
+        newPopup.intWindowNum = intWindowNum
+        newPopup.strOrderPlugin = plugin.Name
+        newPopup.Show()
+        aryPopup.Add(newPopup)
 
     End Sub
 
@@ -410,40 +410,39 @@ ByVal hwndCallback As Integer) As Integer
         ' reach the save.
         If flgEmergency = True Then Return
 
-        Dim NewSettings As New Settings
         ' The stored settings are read first so that fields not set below, such as NoAnimation or
         ' StopSecondHand, keep their saved values.
-        Dim NewSettings2 As Settings = NewSettings.SettingRead()
-        NewSettings2.SoundWindowClose = strSoundUWindowClose
+        Dim NewSettings As Settings = New Settings().SettingRead()
+        NewSettings.SoundWindowClose = strSoundUWindowClose
 
-        NewSettings2.DisplayLeft = Me.Left
-        NewSettings2.DisplayTop = Me.Top
+        NewSettings.DisplayLeft = Me.Left
+        NewSettings.DisplayTop = Me.Top
 
-        NewSettings2.TopMost = Me.TopMost
-        NewSettings2.sukesuke = sukesuke
+        NewSettings.TopMost = Me.TopMost
+        NewSettings.sukesuke = sukesuke
 
-        NewSettings2.Scaling = intScale
-        NewSettings2.Mikire = flgMikire
+        NewSettings.Scaling = dblScale
+        NewSettings.Mikire = flgMikire
 
-        NewSettings2.DateDisplay = flgDateDisplay
-        NewSettings2.TimeDisplay = flgTimeDisplay
-        NewSettings2.WeekDisplay = flgWeekDisplay
+        NewSettings.DateDisplay = flgDateDisplay
+        NewSettings.TimeDisplay = flgTimeDisplay
+        NewSettings.WeekDisplay = flgWeekDisplay
 
-        NewSettings2.SkinID = mnuSkins(intSkinID).Text
+        NewSettings.SkinID = mnuSkins(intSkinID).Text
 
-        NewSettings2.language = strSelectLang
+        NewSettings.language = strSelectLang
 
-        NewSettings2.ClickThrough = flgClickThrough
-        NewSettings2.MouseHide = flgMousehide
+        NewSettings.ClickThrough = flgClickThrough
+        NewSettings.MouseHide = flgMousehide
 
-        NewSettings2.ToolTipDisable = ToolTipOff
-        NewSettings2.Smooth = flgSmooth
+        NewSettings.ToolTipDisable = ToolTipOff
+        NewSettings.Smooth = flgSmooth
 
-        NewSettings2.SmoothSpeed = intSmoothSpeed
-        NewSettings2.DesktopPinning = flgDesktopPinning
+        NewSettings.SmoothSpeed = intSmoothSpeed
+        NewSettings.DesktopPinning = flgDesktopPinning
 
-        NewSettings2.PlaySound = flgPlaySound
-        NewSettings2.SettingWrite()
+        NewSettings.PlaySound = flgPlaySound
+        NewSettings.SettingWrite()
 
         Dim p As Global.SolmeTix.Plugin.IPlugin_1
         ' Every plugin's Initialize runs again after each save.
@@ -461,55 +460,54 @@ ByVal hwndCallback As Integer) As Integer
     Friend Sub loadsetting()
         If flgEmergency = True Then Return
         REM 設定の構造体を読み込む
-        Dim NewSettings As New Settings
-        Dim NewSettings2 As Settings = NewSettings.SettingRead()
+        Dim NewSettings As Settings = New Settings().SettingRead()
 
 
-        flgDateDisplay = NewSettings2.DateDisplay
-        flgTimeDisplay = NewSettings2.TimeDisplay
-        flgWeekDisplay = NewSettings2.WeekDisplay
+        flgDateDisplay = NewSettings.DateDisplay
+        flgTimeDisplay = NewSettings.TimeDisplay
+        flgWeekDisplay = NewSettings.WeekDisplay
 
         REM  滑らかモードオフ
-        flgSmooth = NewSettings2.Smooth
-        intSmoothSpeed = NewSettings2.SmoothSpeed
+        flgSmooth = NewSettings.Smooth
+        intSmoothSpeed = NewSettings.SmoothSpeed
 
-        flgMikire = NewSettings2.Mikire
+        flgMikire = NewSettings.Mikire
 
-        Me.TopMost = NewSettings2.TopMost
+        Me.TopMost = NewSettings.TopMost
 
 
-        flgMousehide = NewSettings2.MouseHide
-        setSukesuke(NewSettings2.sukesuke)
+        flgMousehide = NewSettings.MouseHide
+        setSukesuke(NewSettings.sukesuke)
 
         'デスクトップピン止めオフ
-        flgDesktopPinning = NewSettings2.DesktopPinning
+        flgDesktopPinning = NewSettings.DesktopPinning
 
         REM  マウス非有効モード
-        ToolTipOff = NewSettings2.ToolTipDisable
+        ToolTipOff = NewSettings.ToolTipDisable
 
         REM アニメーションオフモード
-        flgNoAnimation = NewSettings2.NoAnimation
+        flgNoAnimation = NewSettings.NoAnimation
 
         REM アンチエイリアスオフモード
-        flgNoAntialiasing = NewSettings2.NoAntialiasing
+        flgNoAntialiasing = NewSettings.NoAntialiasing
 
         REM スプラッシュ位置設定
-        flgSplashPosition = NewSettings2.SplashPosition
+        intSplashPosition = NewSettings.SplashPosition
 
         REM クリックスルーモード
-        flgClickThrough = NewSettings2.ClickThrough
+        flgClickThrough = NewSettings.ClickThrough
 
         REM 止めている時秒針を焼き付き防止モードオフ設定
-        flgStopSecondHand = NewSettings2.StopSecondHand
+        flgStopSecondHand = NewSettings.StopSecondHand
 
         REM 秒針を完全に消す
-        flgDisableSecondHand = NewSettings2.DisableSecondHand
+        flgDisableSecondHand = NewSettings.DisableSecondHand
 
         REM  時報オフモード
-        flgPlaySound = NewSettings2.PlaySound
+        flgPlaySound = NewSettings.PlaySound
 
         REM スキン自動変更ランダムオプション
-        RandomSkin = NewSettings2.RandomSkin
+        RandomSkin = NewSettings.RandomSkin
 
         Call TooltipNothing()
 
@@ -580,12 +578,12 @@ ByVal hwndCallback As Integer) As Integer
                     flgMousehide = Not flgMousehide
 
                 Case Keys.Down
-                    If intScale < 10 Then
-                        intScale += 1
+                    If dblScale < 10 Then
+                        dblScale += 1
                     End If
                 Case Keys.Up
-                    If intScale > 1 Then
-                        intScale -= 1
+                    If dblScale > 1 Then
+                        dblScale -= 1
                     End If
                 Case Keys.Right
                     REM 次のスキンに切り替え
@@ -628,7 +626,7 @@ ByVal hwndCallback As Integer) As Integer
         End If
     End Sub
 
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub frmMain_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         ' The grab offset is taken only on the first MouseDown of a drag.
         If flgMove = False Then
             intPointX = e.X
@@ -637,7 +635,7 @@ ByVal hwndCallback As Integer) As Integer
         flgMove = True
     End Sub
 
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub frmMain_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         ' A pinned clock ignores drags.
         If flgDesktopPinning = True Then Exit Sub
         If flgMove = True Then
@@ -646,16 +644,16 @@ ByVal hwndCallback As Integer) As Integer
         End If
     End Sub
 
-    Public Sub Form1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    Public Sub frmMain_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         If flgMove = True And flgMikire = True Then
             ' The window may hang 30 pixels past the bottom and right edges. For example, with a
             ' height of 768, base 100 and scale 2, Top is capped at 598, putting the bottom edge
             ' at 798.
-            If Me.Top > intDisplayHeight - intBaseSize * intScale + 30 Then
-                Me.Top = CType(intDisplayHeight - intBaseSize * intScale + 30, Integer)
+            If Me.Top > intDisplayHeight - intBaseSize * dblScale + 30 Then
+                Me.Top = CType(intDisplayHeight - intBaseSize * dblScale + 30, Integer)
             End If
-            If Me.Left > intDisplayWidth - intBaseSize * intScale + 30 Then
-                Me.Left = CType(intDisplayWidth - intBaseSize * intScale + 30, Integer)
+            If Me.Left > intDisplayWidth - intBaseSize * dblScale + 30 Then
+                Me.Left = CType(intDisplayWidth - intBaseSize * dblScale + 30, Integer)
             End If
 
             If Me.Top < 0 Then
@@ -722,15 +720,15 @@ ByVal hwndCallback As Integer) As Integer
 
 
         REM プラグインのロード
-        Dim pluginX As zalvozo.SolmeTix.PluginInfo() = SolmeTix.PluginInfo.FindPlugins()
+        Dim pluginInfos As zalvozo.SolmeTix.PluginInfo() = SolmeTix.PluginInfo.FindPlugins()
 
         ' With no plugins this makes an empty array, and the later For Each loops run zero times.
-        ReDim plugins(pluginX.Length - 1)
+        ReDim plugins(pluginInfos.Length - 1)
         Dim i As Integer
 
         For i = 0 To plugins.Length - 1
             REM プラグインの初期化
-            plugins(i) = pluginX(i).CreateInstance(Me)
+            plugins(i) = pluginInfos(i).CreateInstance(Me)
         Next
 
         frmSplashBase.setStatus("プラグインの初期化中...", 15)
@@ -841,7 +839,7 @@ ByVal hwndCallback As Integer) As Integer
 
         frmSplashBase.setStatus("時計の大きさをセット...", 70)
         REM デフォルト拡大率セット
-        intScale = tmpSettings.Scaling
+        dblScale = tmpSettings.Scaling
 
         frmSplashBase.setStatus("タイマーを開始...", 75)
         REM タイマー設定
@@ -952,7 +950,7 @@ ByVal hwndCallback As Integer) As Integer
         frmAboutBase.Show()
     End Sub
 
-    Private Sub mnumnuDispOption_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDispOption.Click
+    Private Sub mnuDispOption_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDispOption.Click
         Dim frm As frmDisplayOptionMain
         frm = New frmDisplayOptionMain
         Dim frm2 As New frmDisplayOptionBase
@@ -1130,7 +1128,7 @@ ByVal hwndCallback As Integer) As Integer
         ImageDrawMain(dat, 100)
     End Sub
 
-    Private Sub ImageDrawMain(ByVal dat As DateTime, ByVal intPercent As Double)
+    Private Sub ImageDrawMain(ByVal dat As DateTime, ByVal dblPercent As Double)
         If clock.getImage Is Nothing Then Exit Sub
 
         ' With the second hand stopped, the picture changes only on a new minute, so redraws
@@ -1143,7 +1141,7 @@ ByVal hwndCallback As Integer) As Integer
         Else
             ' The minute is recorded only for full (100%) frames, so startup frames never mark a
             ' minute as drawn.
-            If intPercent = 100 Then intNowMinute = dat.Minute
+            If dblPercent = 100 Then intNowMinute = dat.Minute
         End If
 
         REM 時計の大きさ
@@ -1168,18 +1166,18 @@ ByVal hwndCallback As Integer) As Integer
         End If
 
         REM 滑らかモード用パーセント
-        clock.setRad(intPercent)
+        clock.setRad(dblPercent)
 
-        Dim secondPanel As Bitmap = clock.Flip()
+        Dim bmpClock As Bitmap = clock.Flip()
 
         REM 時計作成
         Dim bmpAll As Bitmap
-        Dim i As Double
+        Dim dblRatio As Double
 
-        ' Ratio from skin pixels to screen pixels. For example, intBaseSize 100, intScale 2 and a
+        ' Ratio from skin pixels to screen pixels. For example, intBaseSize 100, dblScale 2 and a
         ' 400-pixel-wide skin give 0.5, so the output is half the source size.
-        i = CType(intBaseSize, Double) * intScale / CType(bmpBase.Width, Double)
-        bmpAll = New Bitmap(CType(secondPanel.Width * i, Integer), CType(secondPanel.Height * i, Integer))
+        dblRatio = intBaseSize * dblScale / bmpBase.Width
+        bmpAll = New Bitmap(CType(bmpClock.Width * dblRatio, Integer), CType(bmpClock.Height * dblRatio, Integer))
         Dim g As Graphics = Graphics.FromImage(bmpAll)
         If flgNoAntialiasing <> True Then
             g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
@@ -1204,7 +1202,7 @@ ByVal hwndCallback As Integer) As Integer
 
         REM <透過処理終了
 
-        g.DrawImage(secondPanel, New Rectangle(0, 0, CType(secondPanel.Width * i, Integer), CType(secondPanel.Height * i, Integer)), 0, 0, secondPanel.Width, secondPanel.Height, GraphicsUnit.Pixel, ia)
+        g.DrawImage(bmpClock, New Rectangle(0, 0, CType(bmpClock.Width * dblRatio, Integer), CType(bmpClock.Height * dblRatio, Integer)), 0, 0, bmpClock.Width, bmpClock.Height, GraphicsUnit.Pixel, ia)
         ia.Dispose()
 
         REM マウスがあればちょっとだけ透過
@@ -1226,7 +1224,7 @@ ByVal hwndCallback As Integer) As Integer
 
         End Try
 
-        secondPanel.Dispose()
+        bmpClock.Dispose()
         bmpAll.Dispose()
         g.Dispose()
 
@@ -1234,12 +1232,12 @@ ByVal hwndCallback As Integer) As Integer
 
     Private Sub PlaySound(ByVal strFile() As String, ByVal PlayMode As AudioPlayMode)
         ' The first existing file in the list is played; the rest are ignored.
-        Dim flgCompleat = False
+        Dim flgFound = False
         Dim playFile As String = ""
         For Each s As String In strFile
-            If System.IO.File.Exists(s) And flgCompleat = False Then
+            If System.IO.File.Exists(s) And flgFound = False Then
                 playFile = s
-                flgCompleat = True
+                flgFound = True
             End If
         Next
 
@@ -1248,7 +1246,7 @@ ByVal hwndCallback As Integer) As Integer
         Call StopSound()
 
         Try
-            If flgCompleat = True Then
+            If flgFound = True Then
                 ' The path is quoted so that spaces in it survive the MCI command.
                 Dim mciCmd As String = "Open """ & playFile & """ Alias " & SoundAlias & " "
                 Dim strReturn As String = ""
@@ -1330,7 +1328,7 @@ ByVal hwndCallback As Integer) As Integer
                 RandomXml.Add(tmpSkin.Random(i).RandomName, tmpSkin.Random(i))
             Next
 
-            strBase = tmpSkin.Base
+            objBase = tmpSkin.Base
 
             REM フォルダを展開する
             Dim obj As New GzipCompression
@@ -1341,7 +1339,7 @@ ByVal hwndCallback As Integer) As Integer
             obj.Decompress("Skin/" & skinFileName(intSkinID) & ".skin", "Skin/" & skinFileName(intSkinID))
 
             Dim objHash As New AllObject
-            objHash.Pass = "_" & strBase.SkinPass & "_"
+            objHash.Pass = "_" & objBase.SkinPass & "_"
 
             SkinImg = objHash.HashtableLoad("Skin/" & skinFileName(intSkinID) & "/Skin.dat")
             SkinSnd = objHash.HashtableLoad("Skin/" & skinFileName(intSkinID) & "/Sound.dat")
@@ -1349,7 +1347,7 @@ ByVal hwndCallback As Integer) As Integer
             System.IO.Directory.Delete("Skin/" & skinFileName(intSkinID), True)
 
             Try
-                bmpBase = New Bitmap(strBase.SkinImageSizeWidth, strBase.SkinImageSizeHeight)
+                bmpBase = New Bitmap(objBase.SkinImageSizeWidth, objBase.SkinImageSizeHeight)
 
             Catch ex As Exception
                 Exit Sub
@@ -1392,7 +1390,6 @@ ByVal hwndCallback As Integer) As Integer
             For i = 0 To SkinXml.Length - 1
                 If SkinXml(i).LayerAnimeID <> "" AndAlso SkinXml(i).LayerAnimeType <> ANIMATION_LEVEL.none Then
                     Dim objAnimation As SkinAnimation
-                    Dim objAnimation2 As SkinAnimation
 
                     If SkinXml(i).LayerAnimeType = ANIMATION_LEVEL.loop Then
                         ' An unknown LayerAnimeID gives Nothing here, and the exception that
@@ -1402,11 +1399,11 @@ ByVal hwndCallback As Integer) As Integer
 
                         intAnimationListLoopMax.Add(i, objAnimation.AnimationImageID.Length)
                     Else
-                        objAnimation2 = CType(AnimeXml(SkinXml(i).LayerAnimeID), SkinAnimation)
+                        objAnimation = CType(AnimeXml(SkinXml(i).LayerAnimeID), SkinAnimation)
                         ' LayerAnimeType is used directly as the slot key, so only types from 0 to
                         ' 10 are advanced by tmrAnimation_Tick.
-                        If intAnimationListNormalMax(SkinXml(i).LayerAnimeType) < objAnimation2.AnimationImageID.Length Then
-                            intAnimationListNormalMax(SkinXml(i).LayerAnimeType) = objAnimation2.AnimationImageID.Length
+                        If intAnimationListNormalMax(SkinXml(i).LayerAnimeType) < objAnimation.AnimationImageID.Length Then
+                            intAnimationListNormalMax(SkinXml(i).LayerAnimeType) = objAnimation.AnimationImageID.Length
                         End If
                     End If
 
@@ -1415,20 +1412,20 @@ ByVal hwndCallback As Integer) As Integer
             Next
 
 
-            clock.setXml(SkinXml, AnimeXml, DigitalXml, TextXml, RandomXml, strBase)
+            clock.setXml(SkinXml, AnimeXml, DigitalXml, TextXml, RandomXml, objBase)
 
             clock.setImage(SkinImg)
             clock.setSound(SkinSnd)
             clock.setStartUp(False)
 
-            strCreator = strBase.SkinCreator
-            strCreatorURL = strBase.HomePageURL
+            strCreator = objBase.SkinCreator
+            strCreatorURL = objBase.HomePageURL
 
             Dim p As Global.SolmeTix.Plugin.IPlugin_1
             For Each p In plugins
                 REM プラグインのスキンの初期化
                 Try
-                    p.SkinLoad(strBase.SkinName)
+                    p.SkinLoad(objBase.SkinName)
                 Catch ex As Exception
                     REM エラーが出ても無視してプログラムのエラーをなくす
                 End Try
@@ -1498,22 +1495,22 @@ ByVal hwndCallback As Integer) As Integer
 
         Call TooltipNothing()
 
-        tasktime = NewLang.Tasktrayicon
-        icoTaskTray.Text = tasktime
+        strTaskTrayText = NewLang.Tasktrayicon
+        icoTaskTray.Text = strTaskTrayText
 
         ' The plugins get the language file name without its extension. For example,
-        ' "lang/English.xml" gives str2 "xml" and str3 "English.xml", so Substring(0, 11 - 3 - 1)
-        ' gives "English".
-        Dim strArray() As String = hasLangXML(strLangName).Split(".")
-        Dim strArray2() As String = hasLangXML(strLangName).Split(System.IO.Path.DirectorySeparatorChar)
-        Dim str2 As String = strArray(strArray.Length - 1)
-        Dim str3 As String = strArray2(strArray2.Length - 1)
+        ' "lang/English.xml" gives strExtension "xml" and strFileName "English.xml", so
+        ' Substring(0, 11 - 3 - 1) gives "English".
+        Dim aryDot() As String = hasLangXML(strLangName).Split(".")
+        Dim aryPath() As String = hasLangXML(strLangName).Split(System.IO.Path.DirectorySeparatorChar)
+        Dim strExtension As String = aryDot(aryDot.Length - 1)
+        Dim strFileName As String = aryPath(aryPath.Length - 1)
 
         Dim p As Global.SolmeTix.Plugin.IPlugin_1
         For Each p In plugins
             REM プラグインのスキンの初期化
             Try
-                p.ChangeLanguage(str3.Substring(0, str3.Length - str2.Length - 1))
+                p.ChangeLanguage(strFileName.Substring(0, strFileName.Length - strExtension.Length - 1))
             Catch ex As Exception
                 REM エラーが出ても無視してプログラムのエラーをなくす
             End Try
@@ -1523,7 +1520,7 @@ ByVal hwndCallback As Integer) As Integer
     End Sub
 
 
-    Private tasktime As String
+    Private strTaskTrayText As String
     Public ToolTipOff As Boolean
     Private Sub TooltipNothing()
         If ToolTipOff = False Then
@@ -1590,9 +1587,9 @@ ByVal hwndCallback As Integer) As Integer
         Dim tmpTime As Date
         tmpTime = Date.Now
 
-        ' NotifyIcon.Text throws ArgumentException above 63 characters, so tasktime plus the date
-        ' string must stay within that.
-        icoTaskTray.Text = tasktime & vbCrLf & tmpTime.ToString
+        ' NotifyIcon.Text throws ArgumentException above 63 characters, so strTaskTrayText plus the
+        ' date string must stay within that.
+        icoTaskTray.Text = strTaskTrayText & vbCrLf & tmpTime.ToString
 
         REM if起動アニメーションが表示してる時do not
 
@@ -1716,13 +1713,13 @@ ByVal hwndCallback As Integer) As Integer
                     Me.Left = Screen.GetWorkingArea(Me).Left
                 End If
 
-                ' Same 30-pixel overhang rule as in Form1_MouseUp.
-                If Me.Left > intDisplayWidth - intBaseSize * intScale + 30 Then
-                    Me.Left = CType(intDisplayWidth - intBaseSize * intScale + 30, Integer)
+                ' Same 30-pixel overhang rule as in frmMain_MouseUp.
+                If Me.Left > intDisplayWidth - intBaseSize * dblScale + 30 Then
+                    Me.Left = CType(intDisplayWidth - intBaseSize * dblScale + 30, Integer)
                 End If
 
-                If Me.Top > intDisplayHeight - intBaseSize * intScale + 30 Then
-                    Me.Top = CType(intDisplayHeight - intBaseSize * intScale + 30, Integer)
+                If Me.Top > intDisplayHeight - intBaseSize * dblScale + 30 Then
+                    Me.Top = CType(intDisplayHeight - intBaseSize * dblScale + 30, Integer)
                 End If
 
                 ImageDrawMain()
@@ -1789,16 +1786,16 @@ ByVal hwndCallback As Integer) As Integer
         ImageDrawMain()
     End Sub
 
-    Public Sub setSukesuke(ByVal intPercent As Double)
-        sukesuke = intPercent
+    Public Sub setSukesuke(ByVal dblSukesuke As Double)
+        sukesuke = dblSukesuke
         Call ImageDrawMain()
     End Sub
 
-    Friend Function getSmoothFlag() As Object
+    Friend Function getSmoothFlag() As Boolean
         Return flgSmooth
     End Function
 
-    Friend Function getSmoothInt() As Object
+    Friend Function getSmoothInt() As Integer
         Return intSmoothSpeed
     End Function
 
@@ -1812,12 +1809,12 @@ ByVal hwndCallback As Integer) As Integer
 
     Friend Sub setWindowSize(ByVal intWinSize As Integer)
         ' The size is stored as a ratio to the base size. For example, 300 / 150 gives scale 2.0.
-        intScale = CType(intWinSize / intBaseSize, Double)
+        dblScale = CType(intWinSize / intBaseSize, Double)
         Call ImageDrawMain()
     End Sub
 
     Friend Function getWindowSize() As Integer
-        Return CType(intBaseSize * intScale, Integer)
+        Return CType(intBaseSize * dblScale, Integer)
     End Function
 
     Friend Function getClickThrough() As Boolean

@@ -11,7 +11,7 @@ Namespace SolmeTix.Clock
         Private AnimeXml As New Hashtable
         Private DigitalXml As New Hashtable
         Private TextXml As New Hashtable
-        Private strBase As New SkinBase
+        Private objBase As New SkinBase
         ''' <summary>
         ''' Random name -> the image id picked when the skin was loaded.
         ''' </summary>
@@ -41,7 +41,7 @@ Namespace SolmeTix.Clock
             AnimeXml = pAnimeXml
             DigitalXml = pDigitalXml
             TextXml = pTextXml
-            strBase = pBase
+            objBase = pBase
             RandomPick = New Hashtable
             Dim rnd As New Random(System.Environment.TickCount And Integer.MaxValue)
             For Each r As SkinRandom In pRandomXml.Values
@@ -130,7 +130,7 @@ Namespace SolmeTix.Clock
         End Function
 
         Public Function Flip() As Bitmap
-            Dim bmp As New Bitmap(Math.Max(strBase.SkinImageSizeWidth, 1), Math.Max(strBase.SkinImageSizeHeight, 1), PixelFormat.Format32bppArgb)
+            Dim bmp As New Bitmap(Math.Max(objBase.SkinImageSizeWidth, 1), Math.Max(objBase.SkinImageSizeHeight, 1), PixelFormat.Format32bppArgb)
             Dim g As Graphics = Graphics.FromImage(bmp)
             g.SmoothingMode = SmoothingMode.AntiAlias
             g.InterpolationMode = InterpolationMode.HighQualityBicubic
