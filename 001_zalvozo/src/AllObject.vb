@@ -3,8 +3,6 @@ Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Security.Cryptography
 Imports System.Text
 
-Imports Plugin_1
-
 
 <Serializable()> Public Class AllObject
 
@@ -92,7 +90,7 @@ Imports Plugin_1
     '=========================================================
     Function AllObjectSave(ByVal strPath As String, ByVal hasObj As Hashtable, ByVal flgDirDel As Boolean, ByVal flgBundle As Boolean) As String
         Dim strTemp As String = "", strKey As String
-        Dim objKey As Object, objTemp As Object
+        Dim objKey As Object
 
         'フォルダ中のファイル全消し
         Try
@@ -178,30 +176,19 @@ Imports Plugin_1
     '=========================================================
     Function AllObjectLoad(ByVal strPath As String, ByVal hasObj As Hashtable) As String
         Dim strTemp As String = ""
-        Dim strExName As String, strFName As String
-        Dim aryFi() As String, aryTmp() As String
-        Dim strTemp2 As String, strDir As String
+        Dim aryFi() As String
+        Dim strFile As String
         Dim AllObj As AllObject
         'フォルダーからファイル取得
         Try
             aryFi = Directory.GetFiles(strPath, "*.dat")
 
-            For Each strTemp2 In aryFi
-
-                '拡張子とファイル名を分ける
-                aryTmp = strTemp2.Split(".")
-                strExName = aryTmp(aryTmp.Length - 1)
-
-                aryTmp = strTemp2.Split("\")
-                strFName = aryTmp(aryTmp.Length - 1)
-
-
-                strDir = strTemp2.Substring(0, (strTemp2.Length - strFName.Length))
+            For Each strFile In aryFi
 
                 ' A file that fails to load, or repeats an Id, is left out; the files after it
                 ' still load.
                 Try
-                    AllObj = LoadFromBinaryFile(strTemp2)
+                    AllObj = LoadFromBinaryFile(strFile)
                     hasObj.Add(AllObj.Id, AllObj)
 
                     strTemp += AllObj.Id + vbTab
@@ -222,18 +209,8 @@ Imports Plugin_1
     'ファイルから読み込み
     '=========================================================
     Function AllObjectLoad(ByVal strFilePath As String) As AllObject
-        Dim strTemp As String, aryTmp() As String, strExName As String, strFName As String
         Dim AllObj As New AllObject
         Try
-            '拡張子とファイル名を分ける
-            aryTmp = strFilePath.Split(".")
-            strExName = aryTmp(aryTmp.Length - 1)
-
-            aryTmp = strFilePath.Split("\")
-            strFName = aryTmp(aryTmp.Length - 1)
-
-            strTemp = strFilePath.Substring(0, (strFilePath.Length - strFName.Length))
-            
             AllObj = LoadFromBinaryFile(strFilePath)
         Catch ex As Exception
 
@@ -244,18 +221,8 @@ Imports Plugin_1
     'Hashtableファイルから読み込み
     '=========================================================
     Function HashtableLoad(ByVal strFilePath As String) As Hashtable
-        Dim strTemp As String, aryTmp() As String, strExName As String, strFName As String
         Dim hasTemp As New Hashtable
         Try
-            '拡張子とファイル名を分ける
-            aryTmp = strFilePath.Split(".")
-            strExName = aryTmp(aryTmp.Length - 1)
-
-            aryTmp = strFilePath.Split("\")
-            strFName = aryTmp(aryTmp.Length - 1)
-
-            strTemp = strFilePath.Substring(0, (strFilePath.Length - strFName.Length))
-
             hasTemp = LoadFromBinaryFile(strFilePath)
         Catch ex As Exception
 

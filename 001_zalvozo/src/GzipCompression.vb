@@ -122,20 +122,20 @@ Friend Class GzipCompression
         Dim fileCount As Integer = br.ReadInt32
         'オフセットの移動 + 現在
         br.BaseStream.Seek(_OFFSET_, SeekOrigin.Begin)
-        Dim filePass As String
+        Dim filePath As String
         Dim readData As Integer
-        Dim gzipsSize As Integer
+        Dim orgSize As Integer
         Dim gzipSize As Integer
         For i As Integer = 0 To (fileCount - 1)
             ' Only the entry's file name is kept, as Compress stores it, so no entry is written
             ' outside dstPath.
-            filePass = dstPath + "/" + System.IO.Path.GetFileName(br.ReadString)    ' ファイル名の読み込み
-            gzipsSize = br.ReadInt32                    ' 元サイズの読み込み（圧縮前）
+            filePath = dstPath + "/" + System.IO.Path.GetFileName(br.ReadString)    ' ファイル名の読み込み
+            orgSize = br.ReadInt32                      ' 元サイズの読み込み（圧縮前）
             gzipSize = br.ReadInt32                     ' 圧縮サイズの読み込み（圧縮後）
             Dim gzipData(gzipSize) As Byte
             gzipData = br.ReadBytes(gzipSize)           ' バイトデータの読み込み
             Dim msGzip As New MemoryStream(gzipData)    ' 合成ファイルストリーム
-            Dim fsDsec As New FileStream(filePass, FileMode.Create)
+            Dim fsDest As New FileStream(filePath, FileMode.Create)
             'GZipStreamオブジェクトを作成する
             Dim gzipStream As New GZipStream(msGzip, CompressionMode.Decompress)
             '読み込み処理
@@ -144,12 +144,12 @@ Friend Class GzipCompression
                 If readData = -1 Then
                     Exit Do
                 Else
-                    fsDsec.WriteByte(CByte(readData))
+                    fsDest.WriteByte(CByte(readData))
                 End If
 
             Loop
             gzipStream.Close()
-            fsDsec.Close()
+            fsDest.Close()
         Next i
         br.Close()
         fs.Close()

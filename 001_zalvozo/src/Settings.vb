@@ -277,10 +277,10 @@ Public Class Settings
         _DisplayTop = 0
         _SmoothSpeed = 250
         _TopMost = False
-        _Scaling = CStr(3)
+        _Scaling = "3"
         _Mikire = False
         _sukesuke = 1
-        _SkinID = CStr(0)
+        _SkinID = "0"
         _ClickThrough = False
         _MouseHide = False
         _ToolTipDisable = False

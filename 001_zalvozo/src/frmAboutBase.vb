@@ -20,8 +20,8 @@ Public Class frmAboutBase
     ''' The working area is read once, at construction, so the drag clamp always uses the screen the
     ''' form was on at that time.
     ''' </summary>
-    Private intDisplayHeight = Screen.GetWorkingArea(Me).Height
-    Private intDisplayWidth = Screen.GetWorkingArea(Me).Width
+    Private intDisplayHeight As Integer = Screen.GetWorkingArea(Me).Height
+    Private intDisplayWidth As Integer = Screen.GetWorkingArea(Me).Width
 
     Public Sub New()
         MyBase.New()
@@ -91,7 +91,6 @@ Public Class frmAboutBase
     ''' </summary>
     Public Sub SetFormBitmap(ByVal SrcBmp As Bitmap)
         Dim blendFunc As New BLENDFUNCTION
-        blendFunc = Nothing
         Dim tmp_g As Graphics = Graphics.FromHwnd(IntPtr.Zero)
         Dim g As Graphics = Graphics.FromImage(SrcBmp)
 
@@ -140,7 +139,7 @@ Public Class frmAboutBase
         frmAboutMain.Location = Me.Location
     End Sub
 
-    Private Sub Form1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub frmAboutBase_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         ' The grab offset is taken only at the start of a drag.
         If flgMove = False Then
             intPointX = e.X
@@ -149,7 +148,7 @@ Public Class frmAboutBase
         flgMove = True
     End Sub
 
-    Private Sub Form1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub frmAboutBase_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If flgMove = True Then
             ' e is relative to the form, so adding the distance moved since the grab keeps the
             ' grabbed point under the cursor.
@@ -163,7 +162,7 @@ Public Class frmAboutBase
         Call ImageDrawMain()    'メイン部の描画
     End Sub
 
-    Public Sub Form1_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    Public Sub frmAboutBase_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         If flgMove = True Then
             ' The window may hang up to 30 pixels past the right and bottom edges of the working
             ' area, but never past the top or left. For example, a working height of 1040 and a
@@ -179,7 +178,7 @@ Public Class frmAboutBase
         intPointX = 0
     End Sub
 
-    Private Sub frmMain_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseClick
+    Private Sub frmAboutBase_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseClick
         'メニューボタン押下
         If (0 <= pntMouse.Y And pntMouse.Y <= 18) And (350 <= pntMouse.X And pntMouse.X < 394) Then
             ' Uses the last MouseMove position, not the click point. The hit area x 350–393, y

@@ -102,8 +102,8 @@ Public Class frmDisplayOptionBase
             ' and WS_THICKFRAME.
             Dim baseParams As CreateParams = MyBase.CreateParams
             baseParams.ExStyle = baseParams.ExStyle Or WS_EX_LAYERED
-            baseParams.Style = baseParams.Style And &HFF7FFFFF
-            baseParams.Style = baseParams.Style And &HFFFBFFFF
+            baseParams.Style = baseParams.Style And Not WS_BORDER
+            baseParams.Style = baseParams.Style And Not WS_THICKFRAME
 
             Return baseParams
         End Get
@@ -181,7 +181,7 @@ Public Class frmDisplayOptionBase
         frmSub.ShowInTaskbar = False
     End Sub
 
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub frmDisplayOptionBase_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
         ' The grab point is recorded only when no drag is active, so it stays fixed for the whole
         ' drag.
         If flgMove = False And flgSizeX = False And flgSizeY = False Then
@@ -238,7 +238,7 @@ Public Class frmDisplayOptionBase
 
     End Sub
 
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
+    Private Sub frmDisplayOptionBase_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         If flgMove = True Then
             If flgSizeX = True Or flgSizeY = True Then
                 ' When dragging the left or top edge, the window moves by the pointer's offset and
@@ -294,7 +294,7 @@ Public Class frmDisplayOptionBase
         ImageDrawMain()
     End Sub
 
-    Public Sub Form1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
+    Public Sub frmDisplayOptionBase_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp
         If flgMove = True Then
             ' After a drag, the window may hang up to 30 pixels past the bottom or right of the
             ' work area, but never above or left of it.
@@ -322,48 +322,48 @@ Public Class frmDisplayOptionBase
     ''' <summary>
     ''' This is the work area of the screen holding the form when it is constructed.
     ''' </summary>
-    Private intDisplayHeight = Screen.GetWorkingArea(Me).Height
-    Private intDisplayWidth = Screen.GetWorkingArea(Me).Width
+    Private intDisplayHeight As Integer = Screen.GetWorkingArea(Me).Height
+    Private intDisplayWidth As Integer = Screen.GetWorkingArea(Me).Width
     Private Sub ImageDrawMain()
-        Dim BmpTemp As New Bitmap(intMeWidth, intMeHeight)
-        Dim g5 As Graphics = Graphics.FromImage(BmpTemp)
-        g5.DrawImage(My.Resources.PLT, 0, 0)
-        g5.DrawImage(My.Resources.PLB, 0, intMeHeight - My.Resources.PLB.Height)
-        g5.DrawImage(My.Resources.PRT, intMeWidth - My.Resources.PRT.Width, 0)
-        g5.DrawImage(My.Resources.PRB, intMeWidth - My.Resources.PRB.Width, intMeHeight - My.Resources.PRB.Height)
-        g5.DrawImage(bmpPT, My.Resources.PLT.Width, 0, intMeWidth - My.Resources.PLT.Width - My.Resources.PRT.Width, bmpPT.Height)
-        g5.DrawImage(bmpPB, My.Resources.PLB.Width, intMeHeight - bmpPB.Height, intMeWidth - My.Resources.PLB.Width - My.Resources.PRB.Width, bmpPB.Height)
-        g5.DrawImage(bmpPL, 0, My.Resources.PLT.Height, bmpPL.Width, intMeHeight - My.Resources.PLT.Height - My.Resources.PLB.Height)
-        g5.DrawImage(bmpPR, intMeWidth - bmpPR.Width, My.Resources.PRT.Height, bmpPR.Width, intMeHeight - My.Resources.PRT.Height - My.Resources.PRB.Height)
+        Dim bmpFrame As New Bitmap(intMeWidth, intMeHeight)
+        Dim gFrame As Graphics = Graphics.FromImage(bmpFrame)
+        gFrame.DrawImage(My.Resources.PLT, 0, 0)
+        gFrame.DrawImage(My.Resources.PLB, 0, intMeHeight - My.Resources.PLB.Height)
+        gFrame.DrawImage(My.Resources.PRT, intMeWidth - My.Resources.PRT.Width, 0)
+        gFrame.DrawImage(My.Resources.PRB, intMeWidth - My.Resources.PRB.Width, intMeHeight - My.Resources.PRB.Height)
+        gFrame.DrawImage(bmpPT, My.Resources.PLT.Width, 0, intMeWidth - My.Resources.PLT.Width - My.Resources.PRT.Width, bmpPT.Height)
+        gFrame.DrawImage(bmpPB, My.Resources.PLB.Width, intMeHeight - bmpPB.Height, intMeWidth - My.Resources.PLB.Width - My.Resources.PRB.Width, bmpPB.Height)
+        gFrame.DrawImage(bmpPL, 0, My.Resources.PLT.Height, bmpPL.Width, intMeHeight - My.Resources.PLT.Height - My.Resources.PLB.Height)
+        gFrame.DrawImage(bmpPR, intMeWidth - bmpPR.Width, My.Resources.PRT.Height, bmpPR.Width, intMeHeight - My.Resources.PRT.Height - My.Resources.PRB.Height)
         ' The interior is filled using the edge tile sizes, so the border strips stay outside it.
         Dim back As New SolidBrush(colBackColor)
-        g5.FillRectangle(back, My.Resources.PL.Width, My.Resources.PT.Height, intMeWidth - My.Resources.PR.Width - My.Resources.PL.Width, intMeHeight - My.Resources.PB.Height - My.Resources.PT.Height)
+        gFrame.FillRectangle(back, My.Resources.PL.Width, My.Resources.PT.Height, intMeWidth - My.Resources.PR.Width - My.Resources.PL.Width, intMeHeight - My.Resources.PB.Height - My.Resources.PT.Height)
         Dim FontC As New Font("ＭＳ ゴシック", 12, FontStyle.Bold)
-        Dim blue As SolidBrush = New SolidBrush(Color.Black)
-        g5.DrawString(frmSub.Text, FontC, blue, 20, 5)
+        Dim black As SolidBrush = New SolidBrush(Color.Black)
+        gFrame.DrawString(frmSub.Text, FontC, black, 20, 5)
         back.Dispose()
         FontC.Dispose()
-        blue.Dispose()
-        Dim bmp2 As New Bitmap(intMeWidth, intMeHeight + 5)
-        Dim g3 As Graphics = Graphics.FromImage(bmp2)
+        black.Dispose()
+        Dim bmpWindow As New Bitmap(intMeWidth, intMeHeight + 5)
+        Dim g As Graphics = Graphics.FromImage(bmpWindow)
         ' The frame is drawn 5 pixels lower on a taller bitmap, which leaves a transparent 5-pixel
         ' band at the top. The hosted form's "+ 5" offset matches this shift.
-        g3.DrawImage(BmpTemp, 0, 5)
+        g.DrawImage(bmpFrame, 0, 5)
         If 0 <= pntMouse.Y And pntMouse.Y <= 20 Then
             If intMeWidth - 46 <= pntMouse.X And pntMouse.X <= intMeWidth - 10 Then
-                g3.DrawImage(My.Resources.about_close_push, intMeWidth - 50, 2)
+                g.DrawImage(My.Resources.about_close_push, intMeWidth - 50, 2)
             End If
         End If
         ' A failed layered-window update is ignored here, so mouse handlers never throw.
         Try
-            SetFormBitmap(bmp2)
+            SetFormBitmap(bmpWindow)
         Catch ex As Exception
 
         End Try
-        BmpTemp.Dispose()
-        g5.Dispose()
-        bmp2.Dispose()
-        g3.Dispose()
+        bmpFrame.Dispose()
+        gFrame.Dispose()
+        bmpWindow.Dispose()
+        g.Dispose()
     End Sub
 
 

@@ -49,18 +49,18 @@ Public Class frmDisplayOptionMain
         stHtml += "    <td class='koumoku1' nowrap>HP</td>"
         stHtml += "  </tr>"
 
-        Dim dtMaxSkinList As Integer
-        Dim dtSkinList As ArrayList
+        Dim intMaxSkinList As Integer
+        Dim arySkinList As ArrayList
 
-        dtSkinList = frmMain.getxmlSkins
+        arySkinList = frmMain.getxmlSkins
 
         ' An empty skin list gives -1 here, so only the header row is written.
-        dtMaxSkinList = dtSkinList.Count - 1
+        intMaxSkinList = arySkinList.Count - 1
 
         Dim i As Integer
-        For i = 0 To dtMaxSkinList
+        For i = 0 To intMaxSkinList
             ' Every entry must be a Skin, or DirectCast throws.
-            Dim objCurSkin As Skin = DirectCast(dtSkinList.Item(i), Skin)
+            Dim objCurSkin As Skin = DirectCast(arySkinList.Item(i), Skin)
 
             stHtml += "  <tr>"
             ' Encoding keeps names and links from breaking the table markup.
@@ -82,40 +82,40 @@ Public Class frmDisplayOptionMain
         Me.webSkinList.DocumentText = stHtml
 
         Dim objSet As New Settings
-        Dim strTmp As Settings = objSet.SettingRead
+        Dim objSettings As Settings = objSet.SettingRead
         'スムーズ
-        Me.chkDateDisplay.Checked = strTmp.DateDisplay
-        Me.chkWeekDisplay.Checked = strTmp.WeekDisplay
-        Me.chkTimeDisplay.Checked = strTmp.TimeDisplay
-        Me.chkSmooth.Checked = strTmp.Smooth
+        Me.chkDateDisplay.Checked = objSettings.DateDisplay
+        Me.chkWeekDisplay.Checked = objSettings.WeekDisplay
+        Me.chkTimeDisplay.Checked = objSettings.TimeDisplay
+        Me.chkSmooth.Checked = objSettings.Smooth
         Me.trcSmooth.Enabled = Me.chkSmooth.Checked
 
         ' The smooth speed is stored at ten times the slider value, so 250 loads as 25. A stored
         ' value outside 10 to 1000 puts the slider out of its 1 to 100 range, and the assignment
         ' throws.
-        Me.trcSmooth.Value = CInt(strTmp.SmoothSpeed / 10)
+        Me.trcSmooth.Value = CInt(objSettings.SmoothSpeed / 10)
         '表示
-        Me.chkMikire.Checked = strTmp.Mikire
-        Me.chkKotei.Checked = strTmp.DesktopPinning
-        Me.chkOverTop.Checked = strTmp.TopMost
-        Me.chkMousehide.Checked = strTmp.MouseHide
+        Me.chkMikire.Checked = objSettings.Mikire
+        Me.chkKotei.Checked = objSettings.DesktopPinning
+        Me.chkOverTop.Checked = objSettings.TopMost
+        Me.chkMousehide.Checked = objSettings.MouseHide
         '透明度設定
-        Me.trcTransparency.Value = CInt(strTmp.sukesuke * 100)
+        Me.trcTransparency.Value = CInt(objSettings.sukesuke * 100)
         lblTransparency.Text = trcTransparency.Value & "%"
         'クリックスルー
         Me.chkClickThrough.Checked = frmMain.getClickThrough
         'その他
-        Me.chkNoAnimation.Checked = strTmp.NoAnimation
-        Me.chkNoStartUpGimmick.Checked = strTmp.NoStartUpGimmick
-        Me.chkNoAntialiasing.Checked = strTmp.NoAntialiasing
-        Me.cboSplashPosition.SelectedIndex = strTmp.SplashPosition
-        Me.chkTooltipOff.Checked = strTmp.ToolTipDisable
-        Me.chkStopSecondHand.Checked = strTmp.StopSecondHand
-        Me.chkDisableSecondHand.Checked = strTmp.DisableSecondHand
+        Me.chkNoAnimation.Checked = objSettings.NoAnimation
+        Me.chkNoStartUpGimmick.Checked = objSettings.NoStartUpGimmick
+        Me.chkNoAntialiasing.Checked = objSettings.NoAntialiasing
+        Me.cboSplashPosition.SelectedIndex = objSettings.SplashPosition
+        Me.chkTooltipOff.Checked = objSettings.ToolTipDisable
+        Me.chkStopSecondHand.Checked = objSettings.StopSecondHand
+        Me.chkDisableSecondHand.Checked = objSettings.DisableSecondHand
 
         Try
             ' An index outside the list throws, so it falls back to the first entry.
-            Me.cboSkinRandomList.SelectedIndex = strTmp.RandomSkin
+            Me.cboSkinRandomList.SelectedIndex = objSettings.RandomSkin
 
         Catch ex As Exception
             Me.cboSkinRandomList.SelectedIndex = 0
@@ -130,7 +130,7 @@ Public Class frmDisplayOptionMain
         For Each Curfile As String In splashList
             lstSplashList.Items.Add(Curfile)
 
-            If strTmp.SplashImage = Curfile Then
+            If objSettings.SplashImage = Curfile Then
                 lstSplashList.SelectedItem = Curfile
             End If
         Next
@@ -145,7 +145,7 @@ Public Class frmDisplayOptionMain
         ' The label sizes itself to its text, so the combo box is placed 25 pixels to its right.
         Me.cboSplashPosition.Left = Me.lblSplashPosition.Left + Me.lblSplashPosition.Width + 25
 
-        Me.chkSplashOff.Checked = strTmp.SplashScreen
+        Me.chkSplashOff.Checked = objSettings.SplashScreen
 
         'ウィンドウのサイズ
         Me.trcWindowSize.Value = frmMain.getWindowSize
@@ -193,48 +193,48 @@ Public Class frmDisplayOptionMain
     Private Sub savesetting()
         Dim objSet As New Settings
         ' Settings are read first, so fields this dialog never assigns keep their stored values.
-        Dim strTmp As Settings = objSet.SettingRead
+        Dim objSettings As Settings = objSet.SettingRead
 
         'スムーズ
-        strTmp.DateDisplay = chkDateDisplay.Checked
-        strTmp.WeekDisplay = chkWeekDisplay.Checked
-        strTmp.TimeDisplay = chkTimeDisplay.Checked
-        strTmp.Smooth = chkSmooth.Checked
-        strTmp.SmoothSpeed = trcSmooth.Value * 10
+        objSettings.DateDisplay = chkDateDisplay.Checked
+        objSettings.WeekDisplay = chkWeekDisplay.Checked
+        objSettings.TimeDisplay = chkTimeDisplay.Checked
+        objSettings.Smooth = chkSmooth.Checked
+        objSettings.SmoothSpeed = trcSmooth.Value * 10
         '表示
-        strTmp.Mikire = chkMikire.Checked
-        strTmp.DesktopPinning = chkKotei.Checked
-        strTmp.TopMost = chkOverTop.Checked
-        strTmp.MouseHide = chkMousehide.Checked
+        objSettings.Mikire = chkMikire.Checked
+        objSettings.DesktopPinning = chkKotei.Checked
+        objSettings.TopMost = chkOverTop.Checked
+        objSettings.MouseHide = chkMousehide.Checked
         '透明度設定
-        strTmp.sukesuke = trcTransparency.Value / 100
+        objSettings.sukesuke = trcTransparency.Value / 100
         'その他
-        strTmp.ToolTipDisable = chkTooltipOff.Checked
-        strTmp.SplashScreen = chkSplashOff.Checked
-        strTmp.NoAnimation = chkNoAnimation.Checked
-        strTmp.NoStartUpGimmick = chkNoStartUpGimmick.Checked
-        strTmp.NoAntialiasing = chkNoAntialiasing.Checked
-        strTmp.SplashPosition = cboSplashPosition.SelectedIndex
+        objSettings.ToolTipDisable = chkTooltipOff.Checked
+        objSettings.SplashScreen = chkSplashOff.Checked
+        objSettings.NoAnimation = chkNoAnimation.Checked
+        objSettings.NoStartUpGimmick = chkNoStartUpGimmick.Checked
+        objSettings.NoAntialiasing = chkNoAntialiasing.Checked
+        objSettings.SplashPosition = cboSplashPosition.SelectedIndex
 
         ' An empty image name means random or no choice, which is what the load path expects.
         If Not chkSplashRandom.Checked Then
             If lstSplashList.SelectedIndex <> -1 Then
-                strTmp.SplashImage = lstSplashList.SelectedItem
+                objSettings.SplashImage = lstSplashList.SelectedItem
             Else
-                strTmp.SplashImage = ""
+                objSettings.SplashImage = ""
             End If
         Else
-            strTmp.SplashImage = ""
+            objSettings.SplashImage = ""
         End If
 
-        strTmp.ClickThrough = chkClickThrough.Checked
-        strTmp.StopSecondHand = chkStopSecondHand.Checked
-        strTmp.DisableSecondHand = chkDisableSecondHand.Checked
-        strTmp.PlaySound = chkPlaySound.Checked
+        objSettings.ClickThrough = chkClickThrough.Checked
+        objSettings.StopSecondHand = chkStopSecondHand.Checked
+        objSettings.DisableSecondHand = chkDisableSecondHand.Checked
+        objSettings.PlaySound = chkPlaySound.Checked
 
-        strTmp.RandomSkin = Me.cboSkinRandomList.SelectedIndex
+        objSettings.RandomSkin = Me.cboSkinRandomList.SelectedIndex
 
-        strTmp.SettingWrite()
+        objSettings.SettingWrite()
         ' The hide option is not stored. The box always starts unchecked, so OK or Apply makes the
         ' main form visible again.
         frmMain.Visible = Not chkDisplayOut.Checked

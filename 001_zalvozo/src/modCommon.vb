@@ -8,15 +8,14 @@ Module modCommon
     Public Function getSplashList() As ArrayList
         getSplashList = New ArrayList
 
-        Dim Str As String()
+        Dim aryFiles As String()
         ' スプラッシュ有効なファイルのリスト
-        Str = Directory.GetFiles("img", "splash*.*")
-        Dim i As Integer = 0
-        For Each tmp In Str
-            If File.Exists(tmp) = True Then
-                Select Case Path.GetExtension(tmp)
+        aryFiles = Directory.GetFiles("img", "splash*.*")
+        For Each strFile In aryFiles
+            If File.Exists(strFile) = True Then
+                Select Case Path.GetExtension(strFile)
                     Case ".jpg", ".jpeg", ".png", ".gif", ".bmp"
-                        getSplashList.Add(Path.GetFileName(tmp))
+                        getSplashList.Add(Path.GetFileName(strFile))
                 End Select
             End If
         Next

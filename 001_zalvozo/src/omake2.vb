@@ -13,8 +13,8 @@ Public Class omake2
     ''' Read once when the form is constructed, so the clamping bounds do not follow later changes
     ''' of screen or working area.
     ''' </summary>
-    Private intDisplayHeight = Screen.GetWorkingArea(Me).Height
-    Private intDisplayWidth = Screen.GetWorkingArea(Me).Width
+    Private intDisplayHeight As Integer = Screen.GetWorkingArea(Me).Height
+    Private intDisplayWidth As Integer = Screen.GetWorkingArea(Me).Width
 
 #Region "描画移動エリア"
     Private Const WS_EX_LAYERED As Integer = &H80000
@@ -90,7 +90,7 @@ Public Class omake2
     ''' <summary>
     ''' Only the first press records the grab point, in client coordinates.
     ''' </summary>
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub omake2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         If flgMove = False Then
             intPointX = e.X
             intPointY = e.Y
@@ -102,7 +102,7 @@ Public Class omake2
     ''' Moves by the pointer's offset from the grab point. A grab at (10,5) and an event at (14,5)
     ''' move Left by 4, after which the grab point is under the pointer again.
     ''' </summary>
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
+    Private Sub omake2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
         If flgMove = True Then
             Me.Top = Me.Top + e.Y - intPointY
             Me.Left = Me.Left + e.X - intPointX
@@ -117,7 +117,7 @@ Public Class omake2
     ''' never past the left or top. With a working height of 1040 and Height 39, Top is capped at
     ''' 1031.
     ''' </summary>
-    Public Sub Form1_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
+    Public Sub omake2_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         If flgMove = True Then
             If Me.Top > (intDisplayHeight - Me.Height) + 30 Then
                 Me.Top = (intDisplayHeight - Me.Height) + 30
@@ -149,15 +149,13 @@ Public Class omake2
 
         ' My.Resources gives a new bitmap on each access; it is drawn and then disposed, leaving the
         ' resource image untouched.
-        Dim btpOs As Bitmap = My.Resources.sp            'リソース1番目を格納
-        Dim grpOs As Graphics = System.Drawing.Graphics.FromImage(btpOs)
+        Dim bmp As Bitmap = My.Resources.sp            'リソース1番目を格納
         ' A failed update is ignored and the previous image stays on screen.
         Try
-            SetFormBitmap(btpOs)
+            SetFormBitmap(bmp)
         Catch ex As Exception
         End Try
-        btpOs.Dispose()
-        grpOs.Dispose()
+        bmp.Dispose()
     End Sub
 
     Private Sub omake2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
