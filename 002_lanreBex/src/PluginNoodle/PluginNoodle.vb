@@ -122,14 +122,13 @@ Public Class PluginNoodle
     ''' Plays the file in Settings.SoundNoodle when it exists, else the resource SoundNoodle.
     ''' </summary>
     Public Sub PlaySound(ByVal strFile As String, ByVal PlayMode As AudioPlayMode)
-        Dim strFileSound As String = strFile
-        Dim Setting_ As Settings = New Settings().SettingRead()
+        Dim setting As Settings = New Settings().SettingRead()
         Try
             StopSound()
-            If strFile = "SoundNoodle" And File.Exists(Setting_.SoundNoodle) Then
-                mciSendString("Open " & """" & Setting_.SoundNoodle & """" & " Alias " & strFileSound & " ", "", 0, 0)
-                mciSendString("Play " & strFileSound & " ", "", 0, 0)
-                strLastPlaySound = strFileSound
+            If strFile = "SoundNoodle" And File.Exists(setting.SoundNoodle) Then
+                mciSendString("Open " & """" & setting.SoundNoodle & """" & " Alias " & strFile & " ", "", 0, 0)
+                mciSendString("Play " & strFile & " ", "", 0, 0)
+                strLastPlaySound = strFile
             Else
                 My.Computer.Audio.Play(My.Resources.SoundNoodle, PlayMode)
             End If
