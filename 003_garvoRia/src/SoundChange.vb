@@ -1,6 +1,4 @@
 Imports System.IO
-Imports garvoRia.SettingFile
-Imports garvoRia.LanguageFile
 Imports garvoRia.PluginTimeSignal
 
 Public Class SoundChange

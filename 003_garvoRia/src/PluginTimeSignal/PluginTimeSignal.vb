@@ -57,9 +57,7 @@ Public Class PluginTimeSignal
     '**********************************************
     Public ReadOnly Property Version() As String Implements IPlugin_1.Version
         Get
-            Dim asm As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
-            Dim v As System.Version = asm.GetName().Version
-            Return v.ToString()
+            Return System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString()
         End Get
     End Property
     '**********************************************
@@ -114,37 +112,29 @@ Public Class PluginTimeSignal
             Dim intEndTime As Integer '終了時刻
             Dim intBreakTime As Integer '中止時刻
             '現在時刻の5秒後～のとき
-            Dim clock1 As Integer = intHour
-            Dim minute1 As Integer = intMinute
-            Dim second1 As Integer = intSecond
-            Dim minute2 = 0
-            Dim second2 = 0
-            Dim hour3 = clock1
-            Dim minute3 = minute1
-            Dim second3 = second1
-            Dim hour4 = hour3
-            Dim minute4 = minute3
+            Dim breakHour As Integer = intHour
+            Dim breakMinute As Integer = intMinute
             ' Borrow from minutes and hours so that now minus 5 seconds stays a valid clock time,
             ' e.g. 15:00:02 becomes 14:59:57.
-            Dim second4 = second3 - 5
-            If second4 < 0 Then
-                minute4 -= 1
-                second4 += 60
+            Dim breakSecond As Integer = intSecond - 5
+            If breakSecond < 0 Then
+                breakMinute -= 1
+                breakSecond += 60
             End If
-            If minute4 < 0 Then
-                hour4 -= 1
-                minute4 += 60
+            If breakMinute < 0 Then
+                breakHour -= 1
+                breakMinute += 60
             End If
-            If hour4 < 0 Then
-                hour4 += 24
+            If breakHour < 0 Then
+                breakHour += 24
             End If
             '開始時刻と中止時刻を設定
-            intStartTime = CInt(Format(hour3, "00") & Format(minute3, "00") & _
-            Format(second3, "00"))
-            intEndTime = CInt(Format(clock1, "00") & Format(minute2, "00") & _
-            Format(second2, "00"))
-            intBreakTime = CInt(Format(hour4, "00") & Format(minute4, "00") & _
-            Format(second4, "00"))
+            intStartTime = CInt(Format(intHour, "00") & Format(intMinute, "00") & _
+            Format(intSecond, "00"))
+            intEndTime = CInt(Format(intHour, "00") & Format(0, "00") & _
+            Format(0, "00"))
+            intBreakTime = CInt(Format(breakHour, "00") & Format(breakMinute, "00") & _
+            Format(breakSecond, "00"))
             '開始時刻から中止時刻以内である場合はアラーム実行
             ' A break time above the start time lies in the day before, as at 00:00:02.
             If intStartTime >= intEndTime And (intEndTime >= intBreakTime Or intBreakTime > intStartTime) And flgTimeSignal = False Then
@@ -157,50 +147,44 @@ Public Class PluginTimeSignal
         ElseIf settingPlugin.flgTimeSignal = True And flgTimeSignal = True Then
             'アラームエンドフラグがオンのとき
             '現在時刻の10秒後よりも後のとき
-            Dim clock1 As Date = Date.Now
+            Dim datNow As Date = Date.Now
             Dim intStartTime As Integer
             Dim intEndTime As Integer
             Dim intBreakTime As Integer
-            Dim hour1 As Integer = clock1.Hour
-            Dim minute1 As Integer = clock1.Minute
-            Dim second1 As Integer = clock1.Second - 10
-            If second1 < 0 Then
-                minute1 -= 1
-                second1 += 60
+            Dim checkHour As Integer = datNow.Hour
+            Dim checkMinute As Integer = datNow.Minute
+            Dim checkSecond As Integer = datNow.Second - 10
+            If checkSecond < 0 Then
+                checkMinute -= 1
+                checkSecond += 60
             End If
-            If minute1 < 0 Then
-                hour1 -= 1
-                minute1 += 60
+            If checkMinute < 0 Then
+                checkHour -= 1
+                checkMinute += 60
             End If
-            If hour1 < 0 Then
-                hour1 += 24
+            If checkHour < 0 Then
+                checkHour += 24
             End If
-            Dim hour2 = hour1
-            Dim minute2 = 0
-            Dim second2 = 0
-            Dim hour3 = hour1
-            Dim minute3 = minute1
-            Dim second3 = second1
-            Dim hour4 = hour3
-            Dim minute4 = minute3
-            Dim second4 = second3 - 5
-            If second4 < 0 Then
-                minute4 -= 1
-                second4 += 60
+            Dim breakHour As Integer = checkHour
+            Dim breakMinute As Integer = checkMinute
+            Dim breakSecond As Integer = checkSecond - 5
+            If breakSecond < 0 Then
+                breakMinute -= 1
+                breakSecond += 60
             End If
-            If minute4 < 0 Then
-                hour4 -= 1
-                minute4 += 60
+            If breakMinute < 0 Then
+                breakHour -= 1
+                breakMinute += 60
             End If
-            If hour4 < 0 Then
-                hour4 += 24
+            If breakHour < 0 Then
+                breakHour += 24
             End If
-            intStartTime = CInt(Format(hour3, "00") & Format(minute3, "00") & _
-            Format(second3, "00"))
-            intEndTime = CInt(Format(hour2, "00") & Format(minute2, "00") & _
-            Format(second2, "00"))
-            intBreakTime = CInt(Format(hour4, "00") & Format(minute4, "00") & _
-            Format(second4, "00"))
+            intStartTime = CInt(Format(checkHour, "00") & Format(checkMinute, "00") & _
+            Format(checkSecond, "00"))
+            intEndTime = CInt(Format(checkHour, "00") & Format(0, "00") & _
+            Format(0, "00"))
+            intBreakTime = CInt(Format(breakHour, "00") & Format(breakMinute, "00") & _
+            Format(breakSecond, "00"))
             ' Same test applied to now minus 10 seconds, so the flag clears only between hh:00:10
             ' and hh:00:15. At 14:00:12, Start is 140002, End is 140000 and Break is 135957, so
             ' the flag clears; at 00:00:12 Break is 235957, in the day before, and it clears too.
@@ -234,13 +218,11 @@ Public Class PluginTimeSignal
         If File.Exists("Plugin/PluginTimeSignal" & strLangName & ".xml") = False Then
             Exit Sub
         End If
-        Dim setting As New Settings
         Dim objLanguage As Language
-        Dim Setting_ As Settings
         ' Read before writing so the stored flag and sound path survive when only Lang changes.
-        Setting_ = setting.SettingRead()
-        Setting_.Lang = strLangName
-        Setting_.SettingWrite()
+        Dim setting As Settings = New Settings().SettingRead()
+        setting.Lang = strLangName
+        setting.SettingWrite()
         objLanguage = New Language
         ' Elements absent from the language file keep the Japanese defaults from Language.
         objLanguage = objLanguage.SettingRead("Plugin/PluginTimeSignal" & strLangName & ".xml")
@@ -267,22 +249,20 @@ Public Class PluginTimeSignal
     'サウンド再生
     '***************************************
     Public Sub PlaySound(ByVal strFile As String, ByVal PlayMode As AudioPlayMode)
-        Dim flgMidi As Object = False
+        Dim flgFile As Boolean = False
         Dim Stream As System.IO.UnmanagedMemoryStream
         Dim strFileSound As String = strFile
         ' Used for every key other than "SoundTimeSignal", and for that key when the configured
         ' file does not exist.
         Stream = My.Resources.SoundTimeSignal
-        Dim setting As New Settings
-        Dim Setting_ As Settings
-        Setting_ = setting.SettingRead()
+        Dim setting As Settings = New Settings().SettingRead()
         '再生ファイル設定がある場合
         Select Case strFile
             Case "SoundTimeSignal"
                 ' An empty or stale path fails File.Exists and falls back to the embedded sound.
-                If File.Exists(Setting_.SoundTimeSignal) = True Then
-                    flgMidi = True
-                    strFile = Setting_.SoundTimeSignal
+                If File.Exists(setting.SoundTimeSignal) = True Then
+                    flgFile = True
+                    strFile = setting.SoundTimeSignal
                 Else
                     Stream = My.Resources.SoundTimeSignal
                 End If
@@ -290,7 +270,7 @@ Public Class PluginTimeSignal
         ' Exceptions from playback are swallowed and MCI return codes are ignored, so a failed
         ' play is silent.
         Try
-            If flgMidi Then
+            If flgFile Then
                 ' Stopping first closes any previous MCI alias, so Open can reuse the same alias
                 ' name.
                 StopSound()
