@@ -55,9 +55,9 @@ Public Class Settings
     Public Sub SettingWrite()
         Dim clsSerializer As New XmlSerializer(GetType(Settings))
         ' FileMode.Create replaces the whole file. The path is relative to the working directory.
-        Dim W As New FileStream("Plugin/PluginNTP.xml", FileMode.Create)
-        clsSerializer.Serialize(W, Me)
-        W.Close()
+        Dim fs As New FileStream("Plugin/PluginNTP.xml", FileMode.Create)
+        clsSerializer.Serialize(fs, Me)
+        fs.Close()
     End Sub
     REM 設定を読み込む
     Public Function SettingRead() As Settings

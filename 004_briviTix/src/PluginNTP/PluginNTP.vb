@@ -25,11 +25,7 @@ Public Class PluginNTP
     REM バージョン
     Readonly Property Version() As String Implements IPlugin_1.Version
         Get
-            Dim assembly As System.Reflection.Assembly
-            Dim ver As System.Version
-            assembly = System.Reflection.Assembly.GetExecutingAssembly()
-            ver = assembly.GetName().Version
-            Return ver.ToString()
+            Return System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString()
         End Get
     End Property
 
@@ -176,8 +172,7 @@ Public Class PluginNTP
         ' Only one server dialog exists; a closed or disposed one is replaced, an open one is
         ' brought to the front.
         If _mainForm Is Nothing OrElse _mainForm.IsDisposed = True Then
-            Dim f As System.Windows.Forms.Form = New ChangeNTPServer
-            _mainForm = f
+            _mainForm = New ChangeNTPServer
             ' An owned form stays above the host window and closes with it.
             _mainForm.Owner = _host.MainForm
             _mainForm.Show()
@@ -202,11 +197,11 @@ Public Class PluginNTP
         Dim clsLang As Language = clsLangSuki.SettingRead("Plugin/PluginNTP" & clsNtp.Lang & ".xml")
         REM 時間合わせ
         Try
-            Dim datetime As Date = clsGetNTP.DoSocketNTPTime(clsNtp.strNtpUrl)
+            Dim datNtp As Date = clsGetNTP.DoSocketNTPTime(clsNtp.strNtpUrl)
             ' Today sets only the date and TimeOfDay only the time, so both are needed to set the
             ' full clock.
-            Today = datetime
-            TimeOfDay = datetime
+            Today = datNtp
+            TimeOfDay = datNtp
             ' A success message appears only if both clock changes worked.
             Me.Host.ShowMessage(Me, "Synchronize", clsLang.MessageSucceed, 3, "")
 
