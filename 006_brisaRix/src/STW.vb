@@ -33,8 +33,8 @@ Public Class STW
 
     End Function
     Const WS_EX_LAYERED As Integer = &H80000
-    Const WS_BORDER As Integer = 8388608
-    Const WS_THICKFRAME As Integer = 262144
+    Const WS_BORDER As Integer = &H800000
+    Const WS_THICKFRAME As Integer = &H40000
     Const AC_SRC_OVER As Byte = &H0
     Const AC_SRC_ALPHA As Byte = &H1
     Const ULW_COLORKEY As Integer = &H1
@@ -62,12 +62,12 @@ Public Class STW
         Dim scrDC As Graphics = Graphics.FromHwnd(System.IntPtr.Zero)
         Dim grp As Graphics = Graphics.FromImage(SrcBmp)
         Dim memDC As System.IntPtr
-            Dim x, mbmp As IntPtr
+            Dim hOldBmp, mbmp As IntPtr
             Dim result As Boolean
             Dim desktopDC As System.IntPtr = scrDC.GetHdc()
             memDC = grp.GetHdc()
             mbmp = SrcBmp.GetHbitmap(Color.Black)
-            x = STW.SelectObject(memDC, mbmp)
+            hOldBmp = STW.SelectObject(memDC, mbmp)
 
             blendFunc.BlendOp = STW.AC_SRC_OVER
             blendFunc.BlendFlags = 0
@@ -82,7 +82,7 @@ Public Class STW
             result = STW.UpdateLayeredWindow(Handle, desktopDC, Location, New Size(SrcBmp.Width, SrcBmp.Height), memDC, New Point(0, 0), 0, blendFunc, STW.ULW_ALPHA)
             ' The previous object is put back into the DC before the HBITMAP is deleted, because a
             ' bitmap still selected into a DC should not be deleted.
-            STW.SelectObject(memDC, x)
+            STW.SelectObject(memDC, hOldBmp)
             STW.DeleteObject(mbmp)
 
             grp.ReleaseHdc(memDC)
@@ -107,8 +107,8 @@ Public Class STW
     ''' These are read once, when the form is constructed. Moving the form to another screen later
     ''' does not update them.
     ''' </summary>
-    Dim intDisplayHeight = Screen.GetWorkingArea(Me).Height             'サイズ指定時にサイズが変わる?
-    Dim intDisplayWidth = Screen.GetWorkingArea(Me).Width
+    Dim intDisplayHeight As Integer = Screen.GetWorkingArea(Me).Height             'サイズ指定時にサイズが変わる?
+    Dim intDisplayWidth As Integer = Screen.GetWorkingArea(Me).Width
     Dim flgPostLog As Boolean = False
     Dim intPostLog As Integer = 0
     ''' <summary>
@@ -270,7 +270,7 @@ Public Class STW
 #End Region
 
 #Region "フォームコントロール"
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown
+    Private Sub STW_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown
         ' The grab offset is recorded only on the first press of a drag.
         If flgMove = False Then
             intPointX = e.X
@@ -291,7 +291,7 @@ Public Class STW
         End If
     End Sub
 
-    Private Sub Form1_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseMove
+    Private Sub STW_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseMove
         If flgMove Then
             ' e is relative to the form, which itself moves. Shifting by the difference from the
             ' grab point keeps the same spot under the cursor.
@@ -350,7 +350,7 @@ Public Class STW
         ImageDrawMain()
     End Sub
 
-    Public Sub Form1_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseUp
+    Public Sub STW_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseUp
         If flgMove Then
             ' Dropping the form lets it hang at most 30 px past the right and bottom edges, and
             ' never past the top or left. For example, a working height of 1040 and a form height
@@ -373,7 +373,7 @@ Public Class STW
         intPointX = 0
     End Sub
 
-    Private Sub frmMain_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
+    Private Sub STW_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick
         ' Hit tests use pntMouse from the last MouseMove, not e. 11 + 100 is 111, the same band as
         ' MouseMove. The buttons are 65 px wide and start at x 20, 93 and 165.
         If (88 <= pntMouse.Y And pntMouse.Y <= 11 + 100) Then
