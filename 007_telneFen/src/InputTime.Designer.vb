@@ -24,8 +24,8 @@ Partial Class InputTime
         Me.tmrDisp = New System.Windows.Forms.Timer(Me.components)
         Me.ButtonSubmit = New System.Windows.Forms.PictureBox()
         Me.ButtonClear = New System.Windows.Forms.PictureBox()
-        Me.ButtonSeq = New System.Windows.Forms.PictureBox()
-        Me.ButtonMin = New System.Windows.Forms.PictureBox()
+        Me.ButtonMinute = New System.Windows.Forms.PictureBox()
+        Me.ButtonHour = New System.Windows.Forms.PictureBox()
         Me.ButtonPower = New System.Windows.Forms.PictureBox()
         Me.Button9 = New System.Windows.Forms.PictureBox()
         Me.Button8 = New System.Windows.Forms.PictureBox()
@@ -40,8 +40,8 @@ Partial Class InputTime
         Me.InputToolTip = New System.Windows.Forms.ToolTip(Me.components)
         CType(Me.ButtonSubmit, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ButtonClear, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ButtonSeq, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.ButtonMin, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ButtonMinute, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ButtonHour, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.ButtonPower, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Button9, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.Button8, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -94,27 +94,27 @@ Partial Class InputTime
         Me.ButtonClear.TabStop = False
         Me.InputToolTip.SetToolTip(Me.ButtonClear, "表示部をクリアします。" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Deleteキーでもおっけ。")
         '
-        'ButtonSeq
+        'ButtonMinute
         '
-        Me.ButtonSeq.BackColor = System.Drawing.Color.Transparent
-        Me.ButtonSeq.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.ButtonSeq.Location = New System.Drawing.Point(120, 114)
-        Me.ButtonSeq.Name = "ButtonSeq"
-        Me.ButtonSeq.Size = New System.Drawing.Size(86, 26)
-        Me.ButtonSeq.TabIndex = 41
-        Me.ButtonSeq.TabStop = False
-        Me.InputToolTip.SetToolTip(Me.ButtonSeq, "ディスプレイの時間の入力フォーカスを" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "切り替えます。")
+        Me.ButtonMinute.BackColor = System.Drawing.Color.Transparent
+        Me.ButtonMinute.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.ButtonMinute.Location = New System.Drawing.Point(120, 114)
+        Me.ButtonMinute.Name = "ButtonMinute"
+        Me.ButtonMinute.Size = New System.Drawing.Size(86, 26)
+        Me.ButtonMinute.TabIndex = 41
+        Me.ButtonMinute.TabStop = False
+        Me.InputToolTip.SetToolTip(Me.ButtonMinute, "ディスプレイの時間の入力フォーカスを" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "切り替えます。")
         '
-        'ButtonMin
+        'ButtonHour
         '
-        Me.ButtonMin.BackColor = System.Drawing.Color.Transparent
-        Me.ButtonMin.Cursor = System.Windows.Forms.Cursors.Hand
-        Me.ButtonMin.Location = New System.Drawing.Point(121, 84)
-        Me.ButtonMin.Name = "ButtonMin"
-        Me.ButtonMin.Size = New System.Drawing.Size(86, 26)
-        Me.ButtonMin.TabIndex = 40
-        Me.ButtonMin.TabStop = False
-        Me.InputToolTip.SetToolTip(Me.ButtonMin, "ディスプレイ時間の入力フォーカスを" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "切り替えます。")
+        Me.ButtonHour.BackColor = System.Drawing.Color.Transparent
+        Me.ButtonHour.Cursor = System.Windows.Forms.Cursors.Hand
+        Me.ButtonHour.Location = New System.Drawing.Point(121, 84)
+        Me.ButtonHour.Name = "ButtonHour"
+        Me.ButtonHour.Size = New System.Drawing.Size(86, 26)
+        Me.ButtonHour.TabIndex = 40
+        Me.ButtonHour.TabStop = False
+        Me.InputToolTip.SetToolTip(Me.ButtonHour, "ディスプレイ時間の入力フォーカスを" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "切り替えます。")
         '
         'ButtonPower
         '
@@ -240,8 +240,8 @@ Partial Class InputTime
         Me.ClientSize = New System.Drawing.Size(219, 293)
         Me.Controls.Add(Me.ButtonSubmit)
         Me.Controls.Add(Me.ButtonClear)
-        Me.Controls.Add(Me.ButtonSeq)
-        Me.Controls.Add(Me.ButtonMin)
+        Me.Controls.Add(Me.ButtonMinute)
+        Me.Controls.Add(Me.ButtonHour)
         Me.Controls.Add(Me.lblResult)
         Me.Controls.Add(Me.ButtonPower)
         Me.Controls.Add(Me.Button9)
@@ -263,8 +263,8 @@ Partial Class InputTime
         Me.TopMost = True
         CType(Me.ButtonSubmit, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ButtonClear, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ButtonSeq, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.ButtonMin, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ButtonMinute, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ButtonHour, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.ButtonPower, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Button9, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Button8, System.ComponentModel.ISupportInitialize).EndInit()
@@ -291,8 +291,8 @@ Partial Class InputTime
     Friend WithEvents Button2 As System.Windows.Forms.PictureBox
     Friend WithEvents Button1 As System.Windows.Forms.PictureBox
     Friend WithEvents Button0 As System.Windows.Forms.PictureBox
-    Friend WithEvents ButtonMin As System.Windows.Forms.PictureBox
-    Friend WithEvents ButtonSeq As System.Windows.Forms.PictureBox
+    Friend WithEvents ButtonHour As System.Windows.Forms.PictureBox
+    Friend WithEvents ButtonMinute As System.Windows.Forms.PictureBox
     Friend WithEvents ButtonClear As System.Windows.Forms.PictureBox
     Friend WithEvents tmrDisp As System.Windows.Forms.Timer
     Friend WithEvents ButtonSubmit As System.Windows.Forms.PictureBox

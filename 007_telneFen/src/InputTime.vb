@@ -1,10 +1,10 @@
 Public Class InputTime
-    Dim InputTimeflgMove As Boolean '移動中フラグ
-    Dim InputTimeintPointX As Integer 'ポイントx座標
-    Dim InputTimeintPointY As Integer 'ポイントy座標
-    Dim InputBmpBase As Bitmap 'ベース画像
-    Dim InputTimeintDisplayHeight = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height '画面解像度Y
-    Dim InputTimeintDisplayWidth = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width '画面解像度X
+    Dim flgMove As Boolean '移動中フラグ
+    Dim intPointX As Integer 'ポイントx座標
+    Dim intPointY As Integer 'ポイントy座標
+    Dim bmpBase As Bitmap 'ベース画像
+    Dim intDisplayHeight As Integer = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height '画面解像度Y
+    Dim intDisplayWidth As Integer = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width '画面解像度X
 
     ''' <summary>
     ''' Digits are kept one per slot, indices 1 to 4: 4 and 3 are hour tens and ones, 2 and 1 are
@@ -22,8 +22,8 @@ Public Class InputTime
     Dim imgButton(17) As Windows.Forms.PictureBox
     Public strAlarm As String
 
-    Private Sub InputNum(ByVal intIn As Decimal)
-        intInput(intDigit) = CInt(intIn)
+    Private Sub InputNum(ByVal intIn As Integer)
+        intInput(intDigit) = intIn
         intDigit -= 1
         ' After the fourth digit the cursor returns to the hour tens, so typing 0,7,3,5 fills
         ' 07:35 and the next digit overwrites the hour again.
@@ -35,13 +35,13 @@ Public Class InputTime
     End Sub
 
     Private Sub InputTime_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        ' Key codes 96 to 105 are NumPad0 to NumPad9 and 48 to 57 are the top-row digits 0 to 9,
-        ' so subtracting the base gives the digit.
-        If e.KeyCode >= 96 And e.KeyCode <= 105 Then
-            ButtonOn(e.KeyCode - 96)
+        ' The number pad and the top-row digit keys each run 0 to 9, so subtracting the key of 0
+        ' gives the digit.
+        If e.KeyCode >= Keys.NumPad0 And e.KeyCode <= Keys.NumPad9 Then
+            ButtonOn(e.KeyCode - Keys.NumPad0)
         End If
-        If e.KeyCode >= 48 And e.KeyCode <= 57 Then
-            ButtonOn(e.KeyCode - 48)
+        If e.KeyCode >= Keys.D0 And e.KeyCode <= Keys.D9 Then
+            ButtonOn(e.KeyCode - Keys.D0)
         End If
         Select Case e.KeyCode
             Case Keys.Enter
@@ -58,17 +58,17 @@ Public Class InputTime
     End Sub
 
     Private Sub InputTime_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
-        If e.KeyCode >= 96 And e.KeyCode <= 105 Then
-            If intDigit = 2 And e.KeyCode - 96 >= 6 And e.KeyCode - 96 <= 9 Then
+        If e.KeyCode >= Keys.NumPad0 And e.KeyCode <= Keys.NumPad9 Then
+            If intDigit = 2 And e.KeyCode - Keys.NumPad0 >= 6 And e.KeyCode - Keys.NumPad0 <= 9 Then
                 Return
             End If
-            ButtonOff(e.KeyCode - 96)
+            ButtonOff(e.KeyCode - Keys.NumPad0)
         End If
-        If e.KeyCode >= 48 And e.KeyCode <= 57 Then
-            If intDigit = 2 And e.KeyCode - 48 >= 6 And e.KeyCode - 48 <= 9 Then
+        If e.KeyCode >= Keys.D0 And e.KeyCode <= Keys.D9 Then
+            If intDigit = 2 And e.KeyCode - Keys.D0 >= 6 And e.KeyCode - Keys.D0 <= 9 Then
                 Return
             End If
-            ButtonOff(e.KeyCode - 48)
+            ButtonOff(e.KeyCode - Keys.D0)
         End If
         Select Case e.KeyCode
             Case Keys.Enter
@@ -121,7 +121,7 @@ Public Class InputTime
         bmpButtonOn(11) = My.Resources.alarm_min_push
 
         'テスト用画像読み込み
-        InputBmpBase = My.Resources.alarm_base
+        bmpBase = My.Resources.alarm_base
 
         imgButton(0) = Button0
         imgButton(1) = Button1
@@ -133,8 +133,8 @@ Public Class InputTime
         imgButton(7) = Button7
         imgButton(8) = Button8
         imgButton(9) = Button9
-        imgButton(10) = ButtonMin
-        imgButton(11) = ButtonSeq
+        imgButton(10) = ButtonHour
+        imgButton(11) = ButtonMinute
         imgButton(14) = ButtonSubmit
         imgButton(16) = ButtonClear
 
@@ -148,22 +148,19 @@ Public Class InputTime
         imgButton(16).Image = bmpButton(16)
 
         'alarm=20:30:00
-        Dim objSetting As New Settings
-        objSetting = objSetting.SettingRead
-
-        Dim Alarm_hour, Alarm_min, Alarm_sec
+        Dim intAlarmHour, intAlarmMin, intAlarmSec As Integer
 
         ' strAlarm must be set before the form loads and hold at least three colon-separated
         ' numbers, e.g. "20:30:00" gives slots 4..1 = 2,0,3,0.
         Dim dt() As String = strAlarm.Split(CChar(":"))
-        Alarm_hour = CInt(dt(0))
-        Alarm_min = CInt(dt(1))
-        Alarm_sec = CInt(dt(2))
+        intAlarmHour = CInt(dt(0))
+        intAlarmMin = CInt(dt(1))
+        intAlarmSec = CInt(dt(2))
 
-        intInput(4) = Alarm_hour \ 10
-        intInput(3) = Alarm_hour Mod 10
-        intInput(2) = Alarm_min \ 10
-        intInput(1) = Alarm_min Mod 10
+        intInput(4) = intAlarmHour \ 10
+        intInput(3) = intAlarmHour Mod 10
+        intInput(2) = intAlarmMin \ 10
+        intInput(1) = intAlarmMin Mod 10
 
         putDisplay()
 
@@ -185,11 +182,11 @@ Public Class InputTime
     ''' </summary>
     Private Sub InputTime_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
 
-        If InputTimeflgMove = False Then
-            InputTimeintPointX = e.X
-            InputTimeintPointY = e.Y
+        If flgMove = False Then
+            intPointX = e.X
+            intPointY = e.Y
         End If
-        InputTimeflgMove = True
+        flgMove = True
 
     End Sub
     ''' <summary>
@@ -198,10 +195,10 @@ Public Class InputTime
     ''' </summary>
     Private Sub InputTime_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseMove
 
-        If InputTimeflgMove = True Then
+        If flgMove = True Then
             '現在のフォーム位置から移動
-            Me.Top = Me.Top + e.Y - InputTimeintPointY
-            Me.Left = Me.Left + e.X - InputTimeintPointX
+            Me.Top = Me.Top + e.Y - intPointY
+            Me.Left = Me.Left + e.X - intPointX
         End If
 
     End Sub
@@ -210,13 +207,13 @@ Public Class InputTime
 
         ' Clamps to the primary screen only, using the base bitmap size as the window size; the
         ' screen size is taken when the form is created.
-        If InputTimeflgMove = True Then
+        If flgMove = True Then
             '画面外に行かないように調整
-            If Me.Top > InputTimeintDisplayHeight - InputBmpBase.Height - 0 Then
-                Me.Top = InputTimeintDisplayHeight - InputBmpBase.Height - 0
+            If Me.Top > intDisplayHeight - bmpBase.Height Then
+                Me.Top = intDisplayHeight - bmpBase.Height
             End If
-            If Me.Left > InputTimeintDisplayWidth - InputBmpBase.Width - 0 Then
-                Me.Left = InputTimeintDisplayWidth - InputBmpBase.Width - 0
+            If Me.Left > intDisplayWidth - bmpBase.Width Then
+                Me.Left = intDisplayWidth - bmpBase.Width
             End If
 
             ' Runs after the right and bottom checks, so on a screen smaller than the bitmap the
@@ -225,9 +222,9 @@ Public Class InputTime
             If Me.Left < 0 Then Me.Left = 0
         End If
 
-        InputTimeflgMove = False
-        InputTimeintPointY = 0
-        InputTimeintPointX = 0
+        flgMove = False
+        intPointY = 0
+        intPointX = 0
     End Sub
 
     Private Sub DrawLoopImage()
@@ -235,7 +232,7 @@ Public Class InputTime
         Me.Refresh()
         Dim objGra As System.Drawing.Graphics
         objGra = Me.CreateGraphics
-        objGra.DrawImage(InputBmpBase, 0, 0)
+        objGra.DrawImage(bmpBase, 0, 0)
         objGra.Dispose()
     End Sub
 
@@ -305,10 +302,10 @@ Public Class InputTime
     ''' <summary>
     ''' Restores the normal image; the index must be one that ButtonOn accepts.
     ''' </summary>
-    Private Sub ButtonOff(ByVal intNum)
+    Private Sub ButtonOff(ByVal intNum As Integer)
         imgButton(intNum).Image = bmpButton(intNum)
     End Sub
-#Region "Imput Button Action"
+#Region "Input Button Action"
     Private Sub Button0_Mousedown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Button0.MouseDown
         ButtonOn(0)
     End Sub
@@ -410,20 +407,20 @@ Public Class InputTime
     Private Sub ButtonSubmit_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonSubmit.MouseUp
         ButtonOff(14)
     End Sub
-    Private Sub ButtonMin_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonMin.MouseDown
+    Private Sub ButtonHour_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonHour.MouseDown
         ButtonOn(10)
         ' ButtonOn runs first with the old cursor; this then moves input to the hour tens.
         intDigit = 4
     End Sub
-    Private Sub ButtonMin_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonMin.MouseUp
+    Private Sub ButtonHour_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonHour.MouseUp
         ButtonOff(10)
     End Sub
-    Private Sub ButtonSeq_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonSeq.MouseDown
+    Private Sub ButtonMinute_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonMinute.MouseDown
         ButtonOn(11)
         ' Moves input to the minute tens, where 6 to 9 are refused.
         intDigit = 2
     End Sub
-    Private Sub ButtonSeq_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonSeq.MouseUp
+    Private Sub ButtonMinute_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonMinute.MouseUp
         ButtonOff(11)
     End Sub
     Private Sub ButtonClear_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ButtonClear.MouseDown

@@ -97,11 +97,7 @@ Public Class PluginAlarm
         ' バージョン
         '-----------------------------------------------------------------------
         Get
-            Dim assm As System.Reflection.Assembly
-            Dim ver As System.Version
-            assm = System.Reflection.Assembly.GetExecutingAssembly()
-            ver = assm.GetName().Version
-            Return ver.ToString()
+            Return System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString()
         End Get
     End Property
 
@@ -150,50 +146,46 @@ Public Class PluginAlarm
             SoundAlarm = settingPlugin.AlarmSettings(i).SoundAlarm
 
             If flgAlarm = True And flgAlarmAlert = False Then
-                Dim s As Integer = intHour 'hour
-                Dim m As Integer = intMinute 'minute
-                Dim h As Integer = intSecond 'second
-
                 ' strAlarm must be three colon-separated integers, hours:minutes:seconds, or Split
                 ' or CInt throws here.
                 Dim arrAlarm As String() = strAlarm.Split(":")
-                Dim hour500 As Object = CInt(arrAlarm(0))
-                Dim minute500 As Object = CInt(arrAlarm(1))
-                Dim second500 As Object = CInt(arrAlarm(2))
+                Dim alarmHour As Integer = CInt(arrAlarm(0))
+                Dim alarmMinute As Integer = CInt(arrAlarm(1))
+                Dim alarmSecond As Integer = CInt(arrAlarm(2))
 
 
                 ' The concatenated digits convert to an integer and the leading zero is dropped:
                 ' 07:30:03 becomes 73003.
-                Dim alarm500FromTo As Integer = Format(s, "00") & Format(m, "00") & Format(h, "00")
+                Dim intCheckTime As Integer = Format(intHour, "00") & Format(intMinute, "00") & Format(intSecond, "00")
 
                 '表示アラーム
-                Dim alarmFromTo As Integer = Format(hour500, "00") & Format(minute500, "00") & Format(second500, "00")
+                Dim intAlarmTime As Integer = Format(alarmHour, "00") & Format(alarmMinute, "00") & Format(alarmSecond, "00")
 
-                Dim sha As Object = s
-                Dim mim As Object = m
+                Dim breakHour As Integer = intHour
+                Dim breakMinute As Integer = intMinute
                 ' The window starts five seconds back, borrowing from minute and hour: 07:30:03
                 ' gives 07:29:58, which is 72958.
-                Dim sek As Object = h - 5
+                Dim breakSecond As Integer = intSecond - 5
 
-                If sek < 0 Then
-                    mim -= 1
-                    sek += 60
+                If breakSecond < 0 Then
+                    breakMinute -= 1
+                    breakSecond += 60
                 End If
 
-                If mim < 0 Then
-                    sha -= 1
-                    mim += 60
+                If breakMinute < 0 Then
+                    breakHour -= 1
+                    breakMinute += 60
                 End If
-                If sha < 0 Then
-                    sha += 24
+                If breakHour < 0 Then
+                    breakHour += 24
                 End If
 
-                Dim ALamFromTo As Integer = Format(sha, "00") & Format(mim, "00") & Format(sek, "00")
+                Dim intBreakTime As Integer = Format(breakHour, "00") & Format(breakMinute, "00") & Format(breakSecond, "00")
 
                 ' Fires when the alarm time lies in the last five seconds. At 07:30:03 an alarm at
                 ' 07:30:00 gives 73003 >= 73000 >= 72958. A call that misses the exact second
                 ' still rings.
-                If alarm500FromTo >= alarmFromTo And alarmFromTo >= ALamFromTo Then
+                If intCheckTime >= intAlarmTime And intAlarmTime >= intBreakTime Then
                     flgAlarmAlert = True
 
 
@@ -220,55 +212,55 @@ Public Class PluginAlarm
                     flgAlarmAlertStop = True
                 End If
             ElseIf flgAlarmAlert = True Then
-                Dim s As Integer = intHour 'hour
-                Dim m As Integer = intMinute 'minute
+                Dim checkHour As Integer = intHour
+                Dim checkMinute As Integer = intMinute
                 ' The time is moved ten seconds back, so the same five-second window matches 10 to
                 ' 15 seconds after the alarm. At 07:30:12 the shifted 07:30:02 gives 73002 >=
                 ' 73000 >= 72957.
-                Dim h As Integer = intSecond - 10 'second
+                Dim checkSecond As Integer = intSecond - 10
 
-                If h < 0 Then
-                    m -= 1
-                    h += 60
+                If checkSecond < 0 Then
+                    checkMinute -= 1
+                    checkSecond += 60
                 End If
-                If m < 0 Then
-                    s -= 1
-                    m += 60
+                If checkMinute < 0 Then
+                    checkHour -= 1
+                    checkMinute += 60
                 End If
-                If s < 0 Then
-                    s += 24
+                If checkHour < 0 Then
+                    checkHour += 24
                 End If
 
 
                 Dim arrAlarm As String() = strAlarm.Split(":")
-                Dim hour500 As Object = CInt(arrAlarm(0))
-                Dim minute500 As Object = CInt(arrAlarm(1))
-                Dim second500 As Object = CInt(arrAlarm(2))
+                Dim alarmHour As Integer = CInt(arrAlarm(0))
+                Dim alarmMinute As Integer = CInt(arrAlarm(1))
+                Dim alarmSecond As Integer = CInt(arrAlarm(2))
 
 
-                Dim alarm500FromTo As Integer = Format(s, "00") & Format(m, "00") & Format(h, "00")
-                Dim alarmFromTo As Integer = Format(hour500, "00") & Format(minute500, "00") & Format(second500, "00")
+                Dim intCheckTime As Integer = Format(checkHour, "00") & Format(checkMinute, "00") & Format(checkSecond, "00")
+                Dim intAlarmTime As Integer = Format(alarmHour, "00") & Format(alarmMinute, "00") & Format(alarmSecond, "00")
 
-                Dim sha As Object = s
-                Dim mim As Object = m
-                Dim sek As Object = h - 5
+                Dim breakHour As Integer = checkHour
+                Dim breakMinute As Integer = checkMinute
+                Dim breakSecond As Integer = checkSecond - 5
 
-                If sek < 0 Then
-                    mim -= 1
-                    sek += 60
+                If breakSecond < 0 Then
+                    breakMinute -= 1
+                    breakSecond += 60
                 End If
 
-                If mim < 0 Then
-                    sha -= 1
-                    mim += 60
+                If breakMinute < 0 Then
+                    breakHour -= 1
+                    breakMinute += 60
                 End If
-                If sha < 0 Then
-                    sha += 24
+                If breakHour < 0 Then
+                    breakHour += 24
                 End If
 
-                Dim ALamFromTo As Integer = Format(sha, "00") & Format(mim, "00") & Format(sek, "00")
+                Dim intBreakTime As Integer = Format(breakHour, "00") & Format(breakMinute, "00") & Format(breakSecond, "00")
 
-                If alarm500FromTo >= alarmFromTo And alarmFromTo >= ALamFromTo Then
+                If intCheckTime >= intAlarmTime And intAlarmTime >= intBreakTime Then
                     ' Releases the single-alarm lock, so slots can fire again; a one-time slot
                     ' that switched itself off releases it too.
                     flgAlarmAlert = False
@@ -278,52 +270,52 @@ Public Class PluginAlarm
             ' Same delayed window as above. For a slot that is still enabled, it stops the sound
             ' 10 to 15 seconds after the alarm time unless a reply has stopped it first.
             If flgAlarm = True And flgAlarmAlertStop = True Then
-                Dim s As Integer = intHour 'hour
-                Dim m As Integer = intMinute 'minute
-                Dim h As Integer = intSecond - 10 'second
+                Dim checkHour As Integer = intHour
+                Dim checkMinute As Integer = intMinute
+                Dim checkSecond As Integer = intSecond - 10
 
-                If h < 0 Then
-                    m -= 1
-                    h += 60
+                If checkSecond < 0 Then
+                    checkMinute -= 1
+                    checkSecond += 60
                 End If
-                If m < 0 Then
-                    s -= 1
-                    m += 60
+                If checkMinute < 0 Then
+                    checkHour -= 1
+                    checkMinute += 60
                 End If
-                If s < 0 Then
-                    s += 24
+                If checkHour < 0 Then
+                    checkHour += 24
                 End If
 
 
                 Dim arrAlarm As String() = strAlarm.Split(":")
-                Dim hour500 As Object = CInt(arrAlarm(0))
-                Dim minute500 As Object = CInt(arrAlarm(1))
-                Dim second500 As Object = CInt(arrAlarm(2))
+                Dim alarmHour As Integer = CInt(arrAlarm(0))
+                Dim alarmMinute As Integer = CInt(arrAlarm(1))
+                Dim alarmSecond As Integer = CInt(arrAlarm(2))
 
 
-                Dim alarm500FromTo As Integer = Format(s, "00") & Format(m, "00") & Format(h, "00")
-                Dim alarmFromTo As Integer = Format(hour500, "00") & Format(minute500, "00") & Format(second500, "00")
+                Dim intCheckTime As Integer = Format(checkHour, "00") & Format(checkMinute, "00") & Format(checkSecond, "00")
+                Dim intAlarmTime As Integer = Format(alarmHour, "00") & Format(alarmMinute, "00") & Format(alarmSecond, "00")
 
-                Dim sha As Object = s
-                Dim mim As Object = m
-                Dim sek As Object = h - 5
+                Dim breakHour As Integer = checkHour
+                Dim breakMinute As Integer = checkMinute
+                Dim breakSecond As Integer = checkSecond - 5
 
-                If sek < 0 Then
-                    mim -= 1
-                    sek += 60
+                If breakSecond < 0 Then
+                    breakMinute -= 1
+                    breakSecond += 60
                 End If
 
-                If mim < 0 Then
-                    sha -= 1
-                    mim += 60
+                If breakMinute < 0 Then
+                    breakHour -= 1
+                    breakMinute += 60
                 End If
-                If sha < 0 Then
-                    sha += 24
+                If breakHour < 0 Then
+                    breakHour += 24
                 End If
 
-                Dim ALamFromTo As Integer = Format(sha, "00") & Format(mim, "00") & Format(sek, "00")
+                Dim intBreakTime As Integer = Format(breakHour, "00") & Format(breakMinute, "00") & Format(breakSecond, "00")
 
-                If alarm500FromTo >= alarmFromTo And alarmFromTo >= ALamFromTo Then
+                If intCheckTime >= intAlarmTime And intAlarmTime >= intBreakTime Then
                     flgAlarmAlertStop = False
 
                     StopSound()
@@ -443,12 +435,8 @@ Public Class PluginAlarm
         '-----------------------------------------------------------------------
         ' 音楽を再生する
         '-----------------------------------------------------------------------
-        Dim flg As Object = False
-        Dim strFileOther As String = strFile
+        Dim flgFile As Boolean = False
         Dim myStream As System.IO.UnmanagedMemoryStream = My.Resources.SoundInput
-
-        Dim objSetting As New Settings()
-        Dim settingClass As Settings = objSetting.SettingRead()
 
         Select Case strFile
             Case "SoundInput"
@@ -457,8 +445,7 @@ Public Class PluginAlarm
                 myStream = My.Resources.SoundInputSubmit
             Case Else
                 If System.IO.File.Exists(strFile) = True Then
-                    flg = True
-                    strFile = strFileOther
+                    flgFile = True
                 Else
                     myStream = My.Resources.SoundAlarm
                 End If
@@ -469,7 +456,7 @@ Public Class PluginAlarm
 
         ' Errors are swallowed; a failed play leaves no sound and no message.
         Try
-            If flg Then
+            If flgFile Then
                 ' Spaces are replaced because the alias is passed unquoted in later commands; the
                 ' path itself stays quoted.
                 Dim strAliasName As String = strFile.Replace("\", "\\").Replace(" ", "_")
