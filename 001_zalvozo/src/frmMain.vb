@@ -121,7 +121,7 @@ REM Skin変更用メニュー
 
     Public strWindowCloseFile() As String
 
-    Public strSoundUWindowClose As String
+    Public strSoundWindowClose As String
 
     REM --- ここの設定はXMLファイルで管理する
     Private flgDateDisplay As Boolean
@@ -413,7 +413,7 @@ ByVal hwndCallback As Integer) As Integer
         ' The stored settings are read first so that fields not set below, such as NoAnimation or
         ' StopSecondHand, keep their saved values.
         Dim NewSettings As Settings = New Settings().SettingRead()
-        NewSettings.SoundWindowClose = strSoundUWindowClose
+        NewSettings.SoundWindowClose = strSoundWindowClose
 
         NewSettings.DisplayLeft = Me.Left
         NewSettings.DisplayTop = Me.Top
@@ -762,7 +762,7 @@ ByVal hwndCallback As Integer) As Integer
 
         For Each f As String In files
 
-            Dim tmpZ As New GzipCompression
+            Dim objGzip As New GzipCompression
             Dim tmpFileName As String = System.IO.Path.GetFileNameWithoutExtension(f)
 
             For Each p In plugins
@@ -776,7 +776,7 @@ ByVal hwndCallback As Integer) As Integer
 
             ' Each package is unpacked only to read its Skin.xml; the folder is deleted below
             ' either way.
-            tmpZ.Decompress(f, "Skin/" & tmpFileName)
+            objGzip.Decompress(f, "Skin/" & tmpFileName)
 
             If System.IO.File.Exists("Skin/" & tmpFileName & "/Skin.xml") = True And System.IO.File.Exists("Skin/" & tmpFileName & "/Skin.dat") = True Then
                 Dim tmpSkin As Skin = New Skin
@@ -887,7 +887,7 @@ ByVal hwndCallback As Integer) As Integer
         tmrAnimation.Interval = 25
 
 
-        strSoundUWindowClose = tmpSettings.SoundWindowClose
+        strSoundWindowClose = tmpSettings.SoundWindowClose
 
         frmSplashBase.setStatus("プラグインの起動中...", 85)
         Dim mnu As ToolStripMenuItem

@@ -118,15 +118,12 @@ Public NotInheritable Class frmSplashBase
                 filename = appSettings.SplashImage
             End If
         End If
-        Dim GFX1 As Graphics
-        GFX1 = Graphics.FromHwnd(Me.Handle)
         If System.IO.File.Exists("img/" & filename) Then
             bmp = New Bitmap("img/" & filename)
         End If
         If bmp.Width < 200 Then
             bmp = New Bitmap(200, 1)
         End If
-        GFX1.Dispose()
         Me.Width = bmp.Width
         Me.Height = bmp.Height + 30
         ' Manual keeps the position set below: Mono applies CenterScreen once the form shows.
