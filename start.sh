@@ -10,7 +10,8 @@ done
 mkdir -p run/Plugin
 cp -r 001_zalvozo/Skin 001_zalvozo/img 001_zalvozo/lang run/ 2>/dev/null || true
 cp 001_zalvozo/help/help.chm run/
-cp stubs/libwinapi.so run/
+# Unlinked first, not written over: a clock that runs keeps the copy it has loaded.
+cp --remove-destination stubs/libwinapi.so run/
 for dll in run/Plugin/*.dll; do
   [ -e "$dll" ] && cp stubs/winapi.dll.config "$dll.config"
 done

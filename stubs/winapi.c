@@ -92,6 +92,7 @@ int DeleteObject(void *hobj) {
 
 static Display *dpy;
 static pthread_t watcher;
+static volatile int stopping;
 
 #define MAX_WIN 32
 static struct { Window win; int w, h; uint32_t *pixels; long dirty_ms; } painted[MAX_WIN];
@@ -136,7 +137,7 @@ static int ignore_errors(Display *d, XErrorEvent *e) { (void)d; (void)e; return 
 /* Repaints a window some time after an Expose, once Mono has painted its own background. */
 static void *watch(void *arg) {
     (void)arg;
-    for (;;) {
+    while (!stopping) {
         usleep(20000);
         pthread_mutex_lock(&lock);
         while (XPending(dpy)) {
@@ -176,6 +177,13 @@ static int open_display(void) {
     XSetErrorHandler(ignore_errors);
     pthread_create(&watcher, NULL, watch, NULL);
     return 1;
+}
+
+/* The watcher ends before the library is unloaded at exit, or it wakes into unmapped code. */
+__attribute__((destructor)) static void stop_watcher(void) {
+    if (!dpy) return;
+    stopping = 1;
+    pthread_join(watcher, NULL);
 }
 
 static int slot_of(Window win) {

@@ -528,9 +528,10 @@ ByVal hwndCallback As Integer) As Integer
 
     End Sub
 
-    Private Sub frmMain_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
-        ' Mono's Application.Exit closes and then disposes the form, so this runs twice; the hook
-        ' is already gone the second time.
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        ' Not at Disposed: Mono's Application.Exit destroys the window first, which posts the quit
+        ' of the main loop, and a message box that the save shows (the NTP plugin's alert) would take
+        ' it and leave the process running. The hook is not set if Load ended early.
         If hHook <> 0 Then Call setMouseHook(False)
         Call savesetting()
         ' Mono's NotifyIcon is not in the components container, so it is disposed here.
